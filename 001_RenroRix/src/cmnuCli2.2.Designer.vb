@@ -1,0 +1,54 @@
+Partial Class cmnuCli2
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmsConIns As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mstConIns As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsConAgr As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBox13 As System.Windows.Forms.GroupBox
+    Friend WithEvents btnCrearCxc As System.Windows.Forms.Button
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents dtpFecPri As System.Windows.Forms.DateTimePicker
+    Friend WithEvents lblMsg As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents dtpFecP As System.Windows.Forms.DateTimePicker
+    Friend WithEvents grdAgr As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridTableStyle3 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents DataGridTextBoxColumn1 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn2 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents lblAnt As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents lblTotPes As System.Windows.Forms.Label
+    Friend WithEvents txtTca As System.Windows.Forms.TextBox
+    Friend WithEvents lblCms As System.Windows.Forms.Label
+    Friend WithEvents txtPcms As System.Windows.Forms.TextBox
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Imprimir As System.Windows.Forms.ToolBarButton
+    Friend WithEvents chkIva As System.Windows.Forms.CheckBox
+    Friend WithEvents txtPiva As System.Windows.Forms.TextBox
+    Friend WithEvents chkCxc As System.Windows.Forms.CheckBox
+    Friend WithEvents chkIns As System.Windows.Forms.CheckBox
+    Friend WithEvents chkFac As System.Windows.Forms.CheckBox
+    Friend WithEvents chkImpVta As System.Windows.Forms.CheckBox
+    Friend WithEvents chkImpEdoCta As System.Windows.Forms.CheckBox
+    Friend WithEvents chkImpFac As System.Windows.Forms.CheckBox
+    Friend WithEvents chkImpPed As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox14 As System.Windows.Forms.GroupBox
+    Friend WithEvents cmsConFol As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnConFol As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBox15 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkPre As System.Windows.Forms.CheckBox
+    Friend WithEvents txtIva As System.Windows.Forms.TextBox
+    Friend WithEvents txtInt As System.Windows.Forms.TextBox
+    Friend WithEvents txtImpMes As System.Windows.Forms.TextBox
+    Friend WithEvents txtAnt As System.Windows.Forms.TextBox
+    Friend WithEvents txtCli2 As System.Windows.Forms.TextBox
+    Friend WithEvents cmsCli As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ConsultarClientesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsCli2 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents grdVta As System.Windows.Forms.DataGrid
+    Friend WithEvents Borrar As System.Windows.Forms.ToolBarButton
+    Friend WithEvents cmbIva As System.Windows.Forms.ComboBox
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents lblTxt As System.Windows.Forms.Label
+End Class

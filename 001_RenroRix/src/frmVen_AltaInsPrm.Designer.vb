@@ -1,0 +1,301 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmVen_AltaInsPrm
+    Inherits System.Windows.Forms.Form
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmVen_AltaInsPrm))
+        Me.ErrorProv = New System.Windows.Forms.ErrorProvider(Me.components)
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.txtIns1 = New System.Windows.Forms.TextBox()
+        Me.txtIns2 = New System.Windows.Forms.TextBox()
+        Me.txtPor = New System.Windows.Forms.TextBox()
+        Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
+        Me.imlToolBar = New System.Windows.Forms.ImageList(Me.components)
+        Me.tbaPrincipal = New System.Windows.Forms.ToolBar()
+        Me.ToolBarButton2 = New System.Windows.Forms.ToolBarButton()
+        Me.ttbaSep1 = New System.Windows.Forms.ToolBarButton()
+        Me.Cancelar = New System.Windows.Forms.ToolBarButton()
+        Me.ToolBarButton5 = New System.Windows.Forms.ToolBarButton()
+        Me.Grabar = New System.Windows.Forms.ToolBarButton()
+        Me.ToolBarButton1 = New System.Windows.Forms.ToolBarButton()
+        Me.Borrar = New System.Windows.Forms.ToolBarButton()
+        Me.PicLogo = New System.Windows.Forms.PictureBox()
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.Label9 = New System.Windows.Forms.Label()
+        Me.Descrip = New RenroRix.DataGridTextBoxColumnNoActiveCell()
+        Me.Gpo = New RenroRix.DataGridTextBoxColumnNoActiveCell()
+        CType(Me.ErrorProv, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'ErrorProv
+        '
+        Me.ErrorProv.ContainerControl = Me
+        '
+        'txtIns1
+        '
+        Me.txtIns1.Location = New System.Drawing.Point(175, 21)
+        Me.txtIns1.MaxLength = 40
+        Me.txtIns1.Name = "txtIns1"
+        Me.txtIns1.Size = New System.Drawing.Size(50, 20)
+        Me.txtIns1.TabIndex = 1
+        Me.txtIns1.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.ToolTip1.SetToolTip(Me.txtIns1, "Insumo de instalación automático")
+        '
+        'txtIns2
+        '
+        Me.txtIns2.Location = New System.Drawing.Point(175, 41)
+        Me.txtIns2.MaxLength = 40
+        Me.txtIns2.Name = "txtIns2"
+        Me.txtIns2.Size = New System.Drawing.Size(50, 20)
+        Me.txtIns2.TabIndex = 70
+        Me.txtIns2.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.ToolTip1.SetToolTip(Me.txtIns2, "Insumo instalación manual")
+        '
+        'txtPor
+        '
+        Me.txtPor.Location = New System.Drawing.Point(175, 61)
+        Me.txtPor.MaxLength = 5
+        Me.txtPor.Name = "txtPor"
+        Me.txtPor.Size = New System.Drawing.Size(41, 20)
+        Me.txtPor.TabIndex = 77
+        Me.txtPor.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.ToolTip1.SetToolTip(Me.txtPor, "Porcentaje de descuento")
+        '
+        'ImageList1
+        '
+        Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList1.Images.SetKeyName(0, "")
+        Me.ImageList1.Images.SetKeyName(1, "")
+        Me.ImageList1.Images.SetKeyName(2, "")
+        Me.ImageList1.Images.SetKeyName(3, "")
+        Me.ImageList1.Images.SetKeyName(4, "")
+        Me.ImageList1.Images.SetKeyName(5, "")
+        Me.ImageList1.Images.SetKeyName(6, "")
+        Me.ImageList1.Images.SetKeyName(7, "")
+        Me.ImageList1.Images.SetKeyName(8, "")
+        Me.ImageList1.Images.SetKeyName(9, "")
+        Me.ImageList1.Images.SetKeyName(10, "")
+        Me.ImageList1.Images.SetKeyName(11, "")
+        Me.ImageList1.Images.SetKeyName(12, "Sat.gif")
+        Me.ImageList1.Images.SetKeyName(13, "Sat.ico")
+        Me.ImageList1.Images.SetKeyName(14, "pdf_review.gif")
+        '
+        'imlToolBar
+        '
+        Me.imlToolBar.ImageStream = CType(resources.GetObject("imlToolBar.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.imlToolBar.TransparentColor = System.Drawing.Color.Transparent
+        Me.imlToolBar.Images.SetKeyName(0, "")
+        Me.imlToolBar.Images.SetKeyName(1, "")
+        Me.imlToolBar.Images.SetKeyName(2, "")
+        Me.imlToolBar.Images.SetKeyName(3, "")
+        Me.imlToolBar.Images.SetKeyName(4, "")
+        Me.imlToolBar.Images.SetKeyName(5, "")
+        Me.imlToolBar.Images.SetKeyName(6, "")
+        Me.imlToolBar.Images.SetKeyName(7, "")
+        Me.imlToolBar.Images.SetKeyName(8, "")
+        Me.imlToolBar.Images.SetKeyName(9, "")
+        Me.imlToolBar.Images.SetKeyName(10, "")
+        Me.imlToolBar.Images.SetKeyName(11, "")
+        Me.imlToolBar.Images.SetKeyName(12, "")
+        Me.imlToolBar.Images.SetKeyName(13, "")
+        Me.imlToolBar.Images.SetKeyName(14, "")
+        Me.imlToolBar.Images.SetKeyName(15, "pdf_review.gif")
+        Me.imlToolBar.Images.SetKeyName(16, "MAIL01A.ICO")
+        Me.imlToolBar.Images.SetKeyName(17, "PRINT.BMP")
+        Me.imlToolBar.Images.SetKeyName(18, "Graphup.jpg")
+        '
+        'tbaPrincipal
+        '
+        Me.tbaPrincipal.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButton2, Me.ttbaSep1, Me.Cancelar, Me.ToolBarButton5, Me.Grabar, Me.ToolBarButton1, Me.Borrar})
+        Me.tbaPrincipal.ButtonSize = New System.Drawing.Size(25, 25)
+        Me.tbaPrincipal.DropDownArrows = True
+        Me.tbaPrincipal.ImageList = Me.imlToolBar
+        Me.tbaPrincipal.Location = New System.Drawing.Point(0, 0)
+        Me.tbaPrincipal.Name = "tbaPrincipal"
+        Me.tbaPrincipal.ShowToolTips = True
+        Me.tbaPrincipal.Size = New System.Drawing.Size(258, 28)
+        Me.tbaPrincipal.TabIndex = 112
+        '
+        'ToolBarButton2
+        '
+        Me.ToolBarButton2.Name = "ToolBarButton2"
+        Me.ToolBarButton2.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        '
+        'ttbaSep1
+        '
+        Me.ttbaSep1.Name = "ttbaSep1"
+        Me.ttbaSep1.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        '
+        'Cancelar
+        '
+        Me.Cancelar.ImageIndex = 6
+        Me.Cancelar.Name = "Cancelar"
+        Me.Cancelar.ToolTipText = "Cancelar"
+        '
+        'ToolBarButton5
+        '
+        Me.ToolBarButton5.Name = "ToolBarButton5"
+        Me.ToolBarButton5.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        '
+        'Grabar
+        '
+        Me.Grabar.ImageIndex = 5
+        Me.Grabar.Name = "Grabar"
+        Me.Grabar.ToolTipText = "Grabar"
+        '
+        'ToolBarButton1
+        '
+        Me.ToolBarButton1.Name = "ToolBarButton1"
+        Me.ToolBarButton1.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        '
+        'Borrar
+        '
+        Me.Borrar.ImageIndex = 7
+        Me.Borrar.Name = "Borrar"
+        Me.Borrar.ToolTipText = "Borrar"
+        Me.Borrar.Visible = False
+        '
+        'PicLogo
+        '
+        Me.PicLogo.Image = CType(resources.GetObject("PicLogo.Image"), System.Drawing.Image)
+        Me.PicLogo.Location = New System.Drawing.Point(12, 150)
+        Me.PicLogo.Name = "PicLogo"
+        Me.PicLogo.Size = New System.Drawing.Size(96, 32)
+        Me.PicLogo.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
+        Me.PicLogo.TabIndex = 104
+        Me.PicLogo.TabStop = False
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.Label2)
+        Me.GroupBox1.Controls.Add(Me.txtPor)
+        Me.GroupBox1.Controls.Add(Me.txtIns2)
+        Me.GroupBox1.Controls.Add(Me.Label1)
+        Me.GroupBox1.Controls.Add(Me.Label9)
+        Me.GroupBox1.Controls.Add(Me.txtIns1)
+        Me.GroupBox1.Location = New System.Drawing.Point(12, 34)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(236, 96)
+        Me.GroupBox1.TabIndex = 0
+        Me.GroupBox1.TabStop = False
+        '
+        'Label2
+        '
+        Me.Label2.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Label2.Location = New System.Drawing.Point(6, 61)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(169, 20)
+        Me.Label2.TabIndex = 78
+        Me.Label2.Text = "Porcentaje de instalación %"
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'Label1
+        '
+        Me.Label1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Label1.Location = New System.Drawing.Point(6, 41)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(169, 20)
+        Me.Label1.TabIndex = 69
+        Me.Label1.Text = "Insumo instalación manual"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'Label9
+        '
+        Me.Label9.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Label9.Location = New System.Drawing.Point(6, 21)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(169, 20)
+        Me.Label9.TabIndex = 68
+        Me.Label9.Text = "Insumo instalación automático"
+        Me.Label9.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'Descrip
+        '
+        Me.Descrip.Format = ""
+        Me.Descrip.FormatInfo = Nothing
+        Me.Descrip.HeaderText = "Descripción"
+        Me.Descrip.MappingName = "aDes"
+        Me.Descrip.NullText = ""
+        Me.Descrip.ReadOnly = True
+        Me.Descrip.Width = 214
+        '
+        'Gpo
+        '
+        Me.Gpo.Alignment = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Gpo.Format = ""
+        Me.Gpo.FormatInfo = Nothing
+        Me.Gpo.MappingName = "aCve"
+        Me.Gpo.NullText = ""
+        Me.Gpo.ReadOnly = True
+        Me.Gpo.Width = 40
+        '
+        'frmVen_AltaInsPrm
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(258, 194)
+        Me.Controls.Add(Me.tbaPrincipal)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.PicLogo)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmVen_AltaInsPrm"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Sistema de Ventas  -  Instalación"
+        CType(Me.ErrorProv, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents PicLogo As System.Windows.Forms.PictureBox
+    Friend WithEvents ErrorProv As System.Windows.Forms.ErrorProvider
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents tbaPrincipal As System.Windows.Forms.ToolBar
+    Friend WithEvents ToolBarButton2 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ttbaSep1 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Cancelar As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton5 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Grabar As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton1 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Borrar As System.Windows.Forms.ToolBarButton
+    Friend WithEvents imlToolBar As System.Windows.Forms.ImageList
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtIns1 As System.Windows.Forms.TextBox
+    Friend WithEvents Descrip As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Gpo As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents txtIns2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtPor As System.Windows.Forms.TextBox
+End Class

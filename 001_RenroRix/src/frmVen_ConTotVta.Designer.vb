@@ -1,0 +1,329 @@
+Partial Class frmVen_ConTotVta
+    Inherits System.Windows.Forms.Form
+
+    'Form esta sustituyendo a Dispose para limpiar la lista de componentes.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    Friend WithEvents ToolBarButton1 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton3 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents tbaPrincipal As System.Windows.Forms.ToolBar
+    Friend WithEvents ExhibeTodo As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton4 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Imprimir As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents PicLogo As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents DataGridTableStyle1 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents Clave As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Nombre As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Cve As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Nomb As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Grupo As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents cmnuSel As System.Windows.Forms.ContextMenu
+    Friend WithEvents mnuConSel As System.Windows.Forms.MenuItem
+    Friend WithEvents cmnuConGpo As System.Windows.Forms.ContextMenu
+    Friend WithEvents cmnuGpo As System.Windows.Forms.MenuItem
+    Friend WithEvents ErrorProv As System.Windows.Forms.ErrorProvider
+    Friend WithEvents grdFol As System.Windows.Forms.DataGrid
+    Friend WithEvents Domi As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Colo As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Ciud As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents NomCiu As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Tel As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Fax As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Email As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Folio As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Rfc As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Curp As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Cuenta As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents imlToolBar As System.Windows.Forms.ImageList
+    Friend WithEvents Ano As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Vta As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents ToolBarButton2 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton5 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents lblReg As System.Windows.Forms.Label
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents chkPrm As System.Windows.Forms.CheckBox
+    Friend WithEvents Prm As RenroRix.DataGridTextBoxColumnNoActiveCell
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmVen_ConTotVta))
+        Me.ToolBarButton1 = New System.Windows.Forms.ToolBarButton()
+        Me.ToolBarButton3 = New System.Windows.Forms.ToolBarButton()
+        Me.tbaPrincipal = New System.Windows.Forms.ToolBar()
+        Me.ExhibeTodo = New System.Windows.Forms.ToolBarButton()
+        Me.ToolBarButton4 = New System.Windows.Forms.ToolBarButton()
+        Me.Imprimir = New System.Windows.Forms.ToolBarButton()
+        Me.ToolBarButton2 = New System.Windows.Forms.ToolBarButton()
+        Me.ToolBarButton5 = New System.Windows.Forms.ToolBarButton()
+        Me.imlToolBar = New System.Windows.Forms.ImageList(Me.components)
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.lblReg = New System.Windows.Forms.Label()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.chkPrm = New System.Windows.Forms.CheckBox()
+        Me.cmnuConGpo = New System.Windows.Forms.ContextMenu()
+        Me.cmnuGpo = New System.Windows.Forms.MenuItem()
+        Me.cmnuSel = New System.Windows.Forms.ContextMenu()
+        Me.mnuConSel = New System.Windows.Forms.MenuItem()
+        Me.PicLogo = New System.Windows.Forms.PictureBox()
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.grdFol = New System.Windows.Forms.DataGrid()
+        Me.DataGridTableStyle1 = New System.Windows.Forms.DataGridTableStyle()
+        Me.Ano = New RenroRix.DataGridTextBoxColumnNoActiveCell()
+        Me.Vta = New RenroRix.DataGridTextBoxColumnNoActiveCell()
+        Me.Prm = New RenroRix.DataGridTextBoxColumnNoActiveCell()
+        Me.ErrorProv = New System.Windows.Forms.ErrorProvider(Me.components)
+        Me.Cuenta = New RenroRix.DataGridTextBoxColumnNoActiveCell()
+        Me.GroupBox4 = New System.Windows.Forms.GroupBox()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox1.SuspendLayout()
+        CType(Me.grdFol, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ErrorProv, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox4.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'ToolBarButton1
+        '
+        Me.ToolBarButton1.Name = "ToolBarButton1"
+        Me.ToolBarButton1.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        '
+        'ToolBarButton3
+        '
+        Me.ToolBarButton3.Name = "ToolBarButton3"
+        Me.ToolBarButton3.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        '
+        'tbaPrincipal
+        '
+        Me.tbaPrincipal.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButton1, Me.ToolBarButton3, Me.ExhibeTodo, Me.ToolBarButton4, Me.Imprimir, Me.ToolBarButton2, Me.ToolBarButton5})
+        Me.tbaPrincipal.DropDownArrows = True
+        Me.tbaPrincipal.ImageList = Me.imlToolBar
+        Me.tbaPrincipal.Location = New System.Drawing.Point(0, 0)
+        Me.tbaPrincipal.Name = "tbaPrincipal"
+        Me.tbaPrincipal.ShowToolTips = True
+        Me.tbaPrincipal.Size = New System.Drawing.Size(319, 28)
+        Me.tbaPrincipal.TabIndex = 64
+        Me.ToolTip1.SetToolTip(Me.tbaPrincipal, "Doble clic par insertar")
+        '
+        'ExhibeTodo
+        '
+        Me.ExhibeTodo.ImageIndex = 3
+        Me.ExhibeTodo.Name = "ExhibeTodo"
+        Me.ExhibeTodo.ToolTipText = "Exhibe Todo"
+        '
+        'ToolBarButton4
+        '
+        Me.ToolBarButton4.Name = "ToolBarButton4"
+        Me.ToolBarButton4.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        '
+        'Imprimir
+        '
+        Me.Imprimir.ImageIndex = 1
+        Me.Imprimir.Name = "Imprimir"
+        Me.Imprimir.ToolTipText = "Imprimir folios"
+        '
+        'ToolBarButton2
+        '
+        Me.ToolBarButton2.Name = "ToolBarButton2"
+        Me.ToolBarButton2.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        '
+        'ToolBarButton5
+        '
+        Me.ToolBarButton5.ImageIndex = 6
+        Me.ToolBarButton5.Name = "ToolBarButton5"
+        Me.ToolBarButton5.ToolTipText = "Gráfica de ventas"
+        '
+        'imlToolBar
+        '
+        Me.imlToolBar.ImageStream = CType(resources.GetObject("imlToolBar.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.imlToolBar.TransparentColor = System.Drawing.Color.Transparent
+        Me.imlToolBar.Images.SetKeyName(0, "")
+        Me.imlToolBar.Images.SetKeyName(1, "")
+        Me.imlToolBar.Images.SetKeyName(2, "")
+        Me.imlToolBar.Images.SetKeyName(3, "")
+        Me.imlToolBar.Images.SetKeyName(4, "print.gif")
+        Me.imlToolBar.Images.SetKeyName(5, "WASTE.ICO")
+        Me.imlToolBar.Images.SetKeyName(6, "GRAPH07.ICO")
+        '
+        'lblReg
+        '
+        Me.lblReg.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lblReg.Location = New System.Drawing.Point(260, 622)
+        Me.lblReg.Name = "lblReg"
+        Me.lblReg.Size = New System.Drawing.Size(45, 16)
+        Me.lblReg.TabIndex = 106
+        Me.lblReg.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.ToolTip1.SetToolTip(Me.lblReg, "Número de registros")
+        '
+        'Label5
+        '
+        Me.Label5.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Label5.Location = New System.Drawing.Point(8, 11)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(22, 15)
+        Me.Label5.TabIndex = 72
+        Me.Label5.Text = "P"
+        Me.Label5.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.ToolTip1.SetToolTip(Me.Label5, "Venta Promedio")
+        '
+        'chkPrm
+        '
+        Me.chkPrm.AutoSize = True
+        Me.chkPrm.Location = New System.Drawing.Point(12, 29)
+        Me.chkPrm.Name = "chkPrm"
+        Me.chkPrm.Size = New System.Drawing.Size(15, 14)
+        Me.chkPrm.TabIndex = 70
+        Me.ToolTip1.SetToolTip(Me.chkPrm, "Venta Promedio")
+        Me.chkPrm.UseVisualStyleBackColor = True
+        '
+        'cmnuConGpo
+        '
+        Me.cmnuConGpo.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.cmnuGpo})
+        '
+        'cmnuGpo
+        '
+        Me.cmnuGpo.Index = 0
+        Me.cmnuGpo.Text = "&Consultar grupos"
+        '
+        'cmnuSel
+        '
+        Me.cmnuSel.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuConSel})
+        '
+        'mnuConSel
+        '
+        Me.mnuConSel.Index = 0
+        Me.mnuConSel.Text = "&Consultar selecciones"
+        '
+        'PicLogo
+        '
+        Me.PicLogo.Location = New System.Drawing.Point(16, 622)
+        Me.PicLogo.Name = "PicLogo"
+        Me.PicLogo.Size = New System.Drawing.Size(92, 32)
+        Me.PicLogo.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
+        Me.PicLogo.TabIndex = 65
+        Me.PicLogo.TabStop = False
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.grdFol)
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 32)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(306, 569)
+        Me.GroupBox1.TabIndex = 66
+        Me.GroupBox1.TabStop = False
+        '
+        'grdFol
+        '
+        Me.grdFol.CaptionForeColor = System.Drawing.Color.White
+        Me.grdFol.DataMember = ""
+        Me.grdFol.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.grdFol.Location = New System.Drawing.Point(8, 19)
+        Me.grdFol.Name = "grdFol"
+        Me.grdFol.ReadOnly = True
+        Me.grdFol.Size = New System.Drawing.Size(289, 541)
+        Me.grdFol.TabIndex = 57
+        Me.grdFol.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle1})
+        '
+        'DataGridTableStyle1
+        '
+        Me.DataGridTableStyle1.DataGrid = Me.grdFol
+        Me.DataGridTableStyle1.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.Ano, Me.Vta, Me.Prm})
+        Me.DataGridTableStyle1.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.DataGridTableStyle1.MappingName = "tabFol"
+        Me.DataGridTableStyle1.ReadOnly = True
+        '
+        'Ano
+        '
+        Me.Ano.Format = ""
+        Me.Ano.FormatInfo = Nothing
+        Me.Ano.HeaderText = "Año"
+        Me.Ano.MappingName = "aAno"
+        Me.Ano.NullText = ""
+        Me.Ano.ReadOnly = True
+        Me.Ano.Width = 42
+        '
+        'Vta
+        '
+        Me.Vta.Alignment = System.Windows.Forms.HorizontalAlignment.Right
+        Me.Vta.Format = "#,##0.00"
+        Me.Vta.FormatInfo = Nothing
+        Me.Vta.HeaderText = "Venta  ."
+        Me.Vta.MappingName = "aVta"
+        Me.Vta.NullText = ""
+        Me.Vta.ReadOnly = True
+        Me.Vta.Width = 95
+        '
+        'Prm
+        '
+        Me.Prm.Alignment = System.Windows.Forms.HorizontalAlignment.Right
+        Me.Prm.Format = "#,##0.00"
+        Me.Prm.FormatInfo = Nothing
+        Me.Prm.HeaderText = "Promedio  ."
+        Me.Prm.MappingName = "aPrm"
+        Me.Prm.NullText = ""
+        Me.Prm.Width = 95
+        '
+        'ErrorProv
+        '
+        Me.ErrorProv.ContainerControl = Me
+        '
+        'Cuenta
+        '
+        Me.Cuenta.Format = ""
+        Me.Cuenta.FormatInfo = Nothing
+        Me.Cuenta.HeaderText = "    Cuenta contable"
+        Me.Cuenta.MappingName = "aCta"
+        Me.Cuenta.NullText = ""
+        Me.Cuenta.ReadOnly = True
+        Me.Cuenta.Width = 115
+        '
+        'GroupBox4
+        '
+        Me.GroupBox4.Controls.Add(Me.Label5)
+        Me.GroupBox4.Controls.Add(Me.chkPrm)
+        Me.GroupBox4.Location = New System.Drawing.Point(204, 605)
+        Me.GroupBox4.Name = "GroupBox4"
+        Me.GroupBox4.Size = New System.Drawing.Size(33, 54)
+        Me.GroupBox4.TabIndex = 112
+        Me.GroupBox4.TabStop = False
+        '
+        'frmVen_ConTotVta
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.ClientSize = New System.Drawing.Size(319, 668)
+        Me.Controls.Add(Me.GroupBox4)
+        Me.Controls.Add(Me.lblReg)
+        Me.Controls.Add(Me.PicLogo)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.tbaPrincipal)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmVen_ConTotVta"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Sistema de Ventas - Consultar Ventas Anuales"
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox1.ResumeLayout(False)
+        CType(Me.grdFol, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ErrorProv, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox4.ResumeLayout(False)
+        Me.GroupBox4.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmVen_ModVta2
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents dtpFecPri As System.Windows.Forms.DateTimePicker
+    Friend WithEvents lblMsg As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents dtpFecP As System.Windows.Forms.DateTimePicker
+    Friend WithEvents grdAgr As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridTableStyle3 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents DataGridTextBoxColumn1 As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents DataGridTextBoxColumn2 As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents lblAnt As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents lblTotPes As System.Windows.Forms.Label
+    Friend WithEvents txtTca As System.Windows.Forms.TextBox
+    Friend WithEvents lblCms As System.Windows.Forms.Label
+    Friend WithEvents txtPcms As System.Windows.Forms.TextBox
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents chkIva As System.Windows.Forms.CheckBox
+    Friend WithEvents txtPiva As System.Windows.Forms.TextBox
+    Friend WithEvents chkCxc As System.Windows.Forms.CheckBox
+    Friend WithEvents chkIns As System.Windows.Forms.CheckBox
+    Friend WithEvents chkFac As System.Windows.Forms.CheckBox
+    Friend WithEvents chkImpVta As System.Windows.Forms.CheckBox
+    Friend WithEvents chkImpEdoCta As System.Windows.Forms.CheckBox
+    Friend WithEvents chkImpFac As System.Windows.Forms.CheckBox
+    Friend WithEvents chkImpPed As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox14 As System.Windows.Forms.GroupBox
+    Friend WithEvents cmsConFol As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnConFol As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBox15 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkPre As System.Windows.Forms.CheckBox
+    Friend WithEvents tbaPrincipal As System.Windows.Forms.ToolBar
+    Friend WithEvents ToolBarButton9 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton1 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Grabar As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton11 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Cancelar As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton13 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Imprimir As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton2 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Insumos As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton3 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents PagosConv As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton4 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents PagosReal As System.Windows.Forms.ToolBarButton
+    Friend WithEvents imlToolBar As System.Windows.Forms.ImageList
+    Friend WithEvents Borrar As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Pdf As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Mail As System.Windows.Forms.ToolBarButton
+    Friend WithEvents lblTxt As System.Windows.Forms.Label
+End Class
