@@ -459,7 +459,7 @@ Partial Public Class cmnuCli2
         bolInter = False
         modNombreEmpresa = modNombreEmpresa.Trim
         'Presenta aviso de envio de correo
-        frmVen_Enviando.Show("Enviando Email...")
+        frmVen_MsgConecSql.Show("Enviando Email...")
 
         Enviar_Email()
 
@@ -470,7 +470,7 @@ Partial Public Class cmnuCli2
             & "No se envió el correo electrónico.", "Correo electrónico no enviado...", MessageBoxButtons.OK, MessageBoxIcon.Information)
             strMensaje = "No se envió correo.  Error en internet - Pol."
         End If
-        frmVen_Enviando.Hide()
+        frmVen_MsgConecSql.Hide()
     End Sub
 
 

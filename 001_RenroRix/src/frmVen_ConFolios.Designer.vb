@@ -65,15 +65,15 @@ Partial Class frmVen_ConFolios
         Me.Label12 = New System.Windows.Forms.Label
         Me.Label8 = New System.Windows.Forms.Label
         Me.chkLis = New System.Windows.Forms.CheckBox
-        Me.Fol = New ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell
-        Me.Fec = New ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell
-        Me.Ref = New ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell
-        Me.Cli = New ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell
-        Me.Subtotal = New ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell
-        Me.Iva = New ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell
-        Me.Total = New ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell
-        Me.Dsc = New ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell
-        Me.Age = New ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell
+        Me.Fol = New RenroRix.DataGridTextBoxColumnNoActiveCell
+        Me.Fec = New RenroRix.DataGridTextBoxColumnNoActiveCell
+        Me.Ref = New RenroRix.DataGridTextBoxColumnNoActiveCell
+        Me.Cli = New RenroRix.DataGridTextBoxColumnNoActiveCell
+        Me.Subtotal = New RenroRix.DataGridTextBoxColumnNoActiveCell
+        Me.Iva = New RenroRix.DataGridTextBoxColumnNoActiveCell
+        Me.Total = New RenroRix.DataGridTextBoxColumnNoActiveCell
+        Me.Dsc = New RenroRix.DataGridTextBoxColumnNoActiveCell
+        Me.Age = New RenroRix.DataGridTextBoxColumnNoActiveCell
         CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.GroupBox1.SuspendLayout()
         Me.GroupBox2.SuspendLayout()
@@ -603,14 +603,14 @@ Partial Class frmVen_ConFolios
     Friend WithEvents grdFol As System.Windows.Forms.DataGrid
     Friend WithEvents lblReg As System.Windows.Forms.Label
     Friend WithEvents DataGridTableStyle1 As System.Windows.Forms.DataGridTableStyle
-    Friend WithEvents Fol As ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents Fec As ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents Cli As ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents Subtotal As ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents Iva As ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents Total As ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents Dsc As ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents Age As ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Fol As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Fec As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Cli As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Subtotal As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Iva As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Total As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Dsc As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Age As RenroRix.DataGridTextBoxColumnNoActiveCell
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents txtNombre As System.Windows.Forms.TextBox
@@ -634,7 +634,7 @@ Partial Class frmVen_ConFolios
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents txtAge As System.Windows.Forms.TextBox
     Friend WithEvents chkNoAgr As System.Windows.Forms.CheckBox
-    Friend WithEvents Ref As ControlTextBoxEntero.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Ref As RenroRix.DataGridTextBoxColumnNoActiveCell
     Friend WithEvents ToolBarButton5 As System.Windows.Forms.ToolBarButton
     Friend WithEvents Insert As System.Windows.Forms.ToolBarButton
     Friend WithEvents Insertar2 As System.Windows.Forms.ToolBarButton

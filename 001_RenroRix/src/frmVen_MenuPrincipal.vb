@@ -179,8 +179,6 @@ Partial Public Class frmVen_MenuPrincipal
     ''' </summary>
     Dim strRegistroLicencia As Module1.RegistroLicencia
     Dim strLicenciaTemporal As Module1.LicenciaTemporal
-    Dim strLicencia As String
-    Dim strLicenciaSS As String
 
     ''' <summary>
     ''' Friend WithEvents lets Handles clauses bind to these items' events. Renaming a field means
@@ -201,17 +199,9 @@ Partial Public Class frmVen_MenuPrincipal
     Friend WithEvents mnuRepEdoCtaRes As System.Windows.Forms.MenuItem
     Friend WithEvents mnuStaFac As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
-    Dim strNombreFiscalSS As String ' variable para el nombre fiscal del renroRixSS.key
-    Dim strCodigoSS As String ' variable para el codigo del renroRixSS.key
-    Dim strClaveSS As String ' variable para la clave del renroRixSS.key
-    Dim strAutorizacionesSS As String ' variable para el numero de autorizaciones del renroRixSS.key
-    Dim strStatusPruebaSS As String ' variable para el status de prueba del renroRixSS.key
 
     ' variable para la fecha de inicio de uso del renroRixSS.key
     ' en cuanto arranca el sistema en su modo de prueba 
-    Dim strFechaPruebaSS As String
-    Dim strNumeroAutSS As String
-    Dim strNumeroStaSS As String
 
     ''' <summary>
     ''' A DataRow belongs to the DataTable that created it, and adding the same row to another table

@@ -260,7 +260,7 @@ Partial Public Class frmVen_ModVta2
     Sub Enviar_Correo()
         bolInter = False
         modNombreEmpresa = modNombreEmpresa.Trim
-        frmVen_Enviando.Show("Enviando Email...")
+        frmVen_MsgConecSql.Show("Enviando Email...")
         Enviar_Email()
         mMsgEmi = mMsgEmi.Trim
         ' Any failure in Enviar_Email, not only a network fault, ends up reported here as an
@@ -270,7 +270,7 @@ Partial Public Class frmVen_ModVta2
             MessageBox.Show("Hay problemas con el internet." & Chr(13) & "No se envió el correo electrónico.", "Correo electrónico no enviado...", MessageBoxButtons.OK, MessageBoxIcon.Information)
             strMensaje = "No se envió correo.  Error en internet - Pol."
         End If
-        frmVen_Enviando.Hide()
+        frmVen_MsgConecSql.Hide()
     End Sub
     Private Sub Enviar_Email()
         Dim Anexo As System.Net.Mail.Attachment

@@ -115,32 +115,32 @@ Partial Public Class Form1
     ''' renaming the source table silently drops these column layouts.
     ''' </summary>
     Friend WithEvents DataGridTableStyle1 As System.Windows.Forms.DataGridTableStyle
-    Friend WithEvents Insumo As GarriRa.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents Descrip As GarriRa.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents Precio As GarriRa.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents Grupo As GarriRa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Insumo As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Descrip As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Precio As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Grupo As RenroRix.DataGridTextBoxColumnNoActiveCell
     Friend WithEvents DataGridTableStyle2 As System.Windows.Forms.DataGridTableStyle
-    Friend WithEvents Clave As GarriRa.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents Descripc As GarriRa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Clave As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Descripc As RenroRix.DataGridTextBoxColumnNoActiveCell
     Friend WithEvents DataGridTableStyle3 As System.Windows.Forms.DataGridTableStyle
-    Friend WithEvents Ins2 As GarriRa.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents Desc2 As GarriRa.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents Cant2 As GarriRa.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents PrecLis As GarriRa.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents PorDsc As GarriRa.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents Total2 As GarriRa.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents PorIva As GarriRa.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents Grupo2 As GarriRa.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents Orden As GarriRa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Ins2 As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Desc2 As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Cant2 As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents PrecLis As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents PorDsc As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Total2 As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents PorIva As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Grupo2 As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Orden As RenroRix.DataGridTextBoxColumnNoActiveCell
     Friend WithEvents lblHwd As System.Windows.Forms.Label
     Friend WithEvents Label8 As System.Windows.Forms.Label
     Friend WithEvents txtPro As System.Windows.Forms.TextBox
-    Friend WithEvents Hwd As GarriRa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Hwd As RenroRix.DataGridTextBoxColumnNoActiveCell
     Friend WithEvents Label26 As System.Windows.Forms.Label
     Friend WithEvents grdCnf As System.Windows.Forms.DataGrid
     Friend WithEvents DataGridTableStyle4 As System.Windows.Forms.DataGridTableStyle
-    Friend WithEvents DataGridTextBoxColumn1 As GarriRa.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents DataGridTextBoxColumn2 As GarriRa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents DataGridTextBoxColumn1 As RenroRix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents DataGridTextBoxColumn2 As RenroRix.DataGridTextBoxColumnNoActiveCell
     Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
     Friend WithEvents txtObs As System.Windows.Forms.TextBox
     Friend WithEvents Label29 As System.Windows.Forms.Label

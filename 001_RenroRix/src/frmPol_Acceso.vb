@@ -1,0 +1,3 @@
+Public Class frmPol_Acceso
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmVen_AltaSeries
+    Inherits System.Windows.Forms.Form
+End Class

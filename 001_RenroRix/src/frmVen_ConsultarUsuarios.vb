@@ -1,0 +1,3 @@
+Public Class frmVen_ConsultarUsuarios
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmVen_Fin
+    Inherits System.Windows.Forms.Form
+End Class
