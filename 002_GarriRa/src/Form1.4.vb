@@ -62,7 +62,7 @@ Partial Public Class Form1
         modNombreEmpresa = "SISTEMAS EJEMPLO SA DE CV"
 
 
-        With New frmCot_Acceso
+        With New frmPol_Acceso
             .ShowDialog()
         End With
         ' The login dialog leaves its result in modPassword. Anything that converts to False ends

@@ -407,8 +407,8 @@ Partial Public Class Form1
         modDataView = davFol2
 
         mImpReg = 1
-        Dim frmImpReportes As frmCot_ImpReportes
-        frmImpReportes = New frmCot_ImpReportes()
+        Dim frmImpReportes As frmVen_ImpReportes
+        frmImpReportes = New frmVen_ImpReportes()
 
         frmImpReportes.ShowDialog()
 

@@ -16,7 +16,7 @@ Partial Public Class Form1
         Cursor.Current = Cursors.WaitCursor 'esto es para el reloj, sale el cursor de espera
 
         'desplegamos la forma de folios seleccionados
-        Dim frm As New frmCot_ConFolios
+        Dim frm As New frmVen_ConFolios
         frm.ShowDialog()
         Cursor.Current = Cursors.Default 'esto coloca el cursor en su estado normal
         ' mintFol is read after the dialog closes; 0 leaves the current quote as it is.

@@ -263,21 +263,6 @@ Partial Public Class Form1
     Dim strForPag As String
     Dim strFolTxt As String
     Dim strCvepro As String
-    Dim decTot As Decimal
-    Dim decDsc As Decimal
-    Dim decIva As Decimal
-    Dim decIva1 As Decimal
-    Dim decIva2 As Decimal
-    Dim decPorDsc As Decimal
-    Dim decSub As Decimal
-    Dim decSubTot As Decimal
-    Dim decTotTot As Decimal
-    Dim decPorIva As Decimal
-    Dim decTotDsc As Decimal
-    Dim decSubSinDsc As Decimal
-    Dim decSum As Decimal
-    Dim decInst As Decimal
-    Dim decPorInst As Decimal
     Dim strInsInst As String
     Dim strInsInst2 As String
     Dim strVec As String

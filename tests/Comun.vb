@@ -1,0 +1,30 @@
+' Ayudas de las pruebas: las cadenas de conexión que el arranque pondría, contra el sustituto de SQL Server.
+Public Module Comun
+    Public Const Servidor As String = "servidor.example,1435"
+    Public Const Psw As String = "<PASSWORD>"
+
+    Public Function Conexion(ByVal strBD As String) As String
+        Return "Data Source=" & Servidor & ";User ID=sa;Password=" & Psw & ";Initial Catalog=" & strBD & ";POOLING=FALSE"
+    End Function
+
+    ''' <summary>Pone las variables del módulo como las deja el arranque de RenroRix tras la licencia y el acceso.</summary>
+    Public Sub PreparaModulo()
+        modSvrSql = Servidor : modPswSql = Psw : modCnx = 2
+        modClaveLicencia = "000001" : modAno = "2026" : modSistema = 38
+        modstrBDSEG = "BDSeg" : modstrBDPol = "BDPol"
+        modstrBDOpe = "BDOpe_000001_2026" : modstrBDCxc = "BDCxc_000001_2026" : modstrBDCnt = "BDCnt_000001_2026"
+        modstrCnnBDSEG = Conexion(modstrBDSEG) : modstrcnnBDPol = Conexion(modstrBDPol) : modstrcnnBDOpe = Conexion(modstrBDOpe)
+        modstrcnnBDCxc = Conexion(modstrBDCxc) : modstrcnnBDCnt = Conexion(modstrBDCnt)
+        modClaveUsuario = "001" : modClaveUsuarioAcceso = "001" : modNombreUsuarioAcceso = "Usuario de Prueba"
+        modNombreEmpresa = "Empresa de Prueba" : modAccesoAutorizado = True : modPassword = True
+        modOpciones = StrDup(100, "1") : mVecPol = StrDup(100, "0") : modVecFac = StrDup(250, "0") : modTca = 1D
+    End Sub
+
+    ''' <summary>Ejecuta una consulta escalar en una base (para comprobar lo que grabó un trabajo).</summary>
+    Public Function Escalar(ByVal strBD As String, ByVal strSql As String) As Object
+        Using cnn As New SqlConnection(Conexion(strBD))
+            cnn.Open()
+            Return New SqlCommand(strSql, cnn).ExecuteScalar()
+        End Using
+    End Function
+End Module
