@@ -3,7 +3,8 @@
 # (stubs/SqlServer) and waits until it accepts connections. Installs nothing; does nothing
 # if MariaDB is already running with these settings. Run as root.
 # Settings: lower_case_table_names=1 and a non-strict sql_mode, so names and implicit
-# conversions behave as SQL Server's do. The stand-in connects as root over the unix socket.
+# conversions behave as SQL Server's do; backslashes are plain characters and CHAR columns come
+# back padded, as in SQL Server. The stand-in connects as root over the unix socket.
 set -e
 
 CNF=/etc/mysql/mariadb.conf.d/90-sqlserver-standin.cnf
@@ -12,18 +13,19 @@ MARCA=$DATOS/.lower_case_table_names_1
 
 activo() { mariadb-admin --protocol=socket -uroot ping >/dev/null 2>&1; }
 
-if [ ! -f "$CNF" ]; then
-    cat > "$CNF" <<'EOF'
-[mysqld]
+CONF='[mysqld]
 lower_case_table_names = 1
-sql_mode = NO_ENGINE_SUBSTITUTION
+sql_mode = NO_ENGINE_SUBSTITUTION,NO_BACKSLASH_ESCAPES,PAD_CHAR_TO_FULL_LENGTH
 character-set-server = utf8mb4
-collation-server = utf8mb4_general_ci
-EOF
+collation-server = utf8mb4_general_ci'
+CAMBIO=0
+if [ "$(cat "$CNF" 2>/dev/null)" != "$CONF" ]; then
+    printf '%s\n' "$CONF" > "$CNF"
+    CAMBIO=1
 fi
 
 if activo; then
-    if [ "$(mariadb -uroot -N -e 'SELECT @@lower_case_table_names')" = "1" ] && [ -f "$MARCA" ]; then
+    if [ $CAMBIO = 0 ] && [ -f "$MARCA" ]; then
         exit 0
     fi
     mariadb-admin -uroot shutdown

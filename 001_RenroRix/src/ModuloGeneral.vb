@@ -3,7 +3,7 @@
 Public Module ModuloGeneral
 
     Public mBor, mImp, mImpReg, mintFol, mMet, mMon, modCnx, modintDigDoc As Integer
-    Public modintDigFac, modintSigno, modRep, modSistema, modStaRep, modTip, mOpc, mTip As Integer
+    Public modintDigFac, modintSigno, modRep, modStaRep, modTip, mOpc, mTip As Integer
     Public mAju, mCto, mDecSalVenc, mDscTot, mHorSis, mHorSop, mIva0, mIva1 As Decimal
     Public mIva2, mIva3, moddecImp, modInteres, modPiva, modTca, mPdscTot, mSalAnt As Decimal
     Public mBolValUtiKeyDoc, mExisteLicSs, modAccesoAutorizado, modAutorizaLicencia, modPassword As Boolean
@@ -32,6 +32,7 @@ Public Module ModuloGeneral
     Public mZon5, mZon6, mZon7, mZon8, strActividad, strTipo As String
     Public modLicMacAdr(10) As String
     Public modDia As Integer
+    Public modSistema As Integer = 38
     Public modTip2, modNombreGrupo, modGrupo, modFiltro, modFechas, mPathRpt, mPathPdf, mPathImce As String
     Public mPathCot, mPathCfd, mPathCer As String
 
