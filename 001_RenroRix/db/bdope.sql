@@ -340,6 +340,10 @@ VALUES ('0001', '01', 1, 0, '001', '001', REPEAT('0', 250), REPEAT('0', 250), 8,
 -- Tasa de IVA de la clave '0' (la que toma strTabIva cuando la zona no existe, frmVen_ModVta2.6.vb:154).
 INSERT INTO OpeIva VALUES ('0', 16.00);
 
+-- Versión de la base de operación que compara AutVerOpe con la del programa.
+CREATE TABLE OpeVer (OpeVer_Ver int);
+INSERT INTO OpeVer VALUES (1);
+
 -- =====================================================================================================
 -- BDCxc: parámetros de cuentas por cobrar
 -- =====================================================================================================
@@ -407,6 +411,10 @@ DELIMITER ;
 
 INSERT INTO CntFolSer VALUES ('FolioCnt', 0);
 INSERT INTO CntPrm VALUES ('0001', '', '0000000000000');
+
+-- Versión de la base de contabilidad que compara AutVerOpe con la del programa.
+CREATE TABLE CntVer (CntVer_Ver int);
+INSERT INTO CntVer VALUES (1);
 
 -- =====================================================================================================
 -- BDDot: el código sólo arma su cadena de conexión (frmVen_MenuPrincipal.5.vb:267-268)
