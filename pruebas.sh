@@ -2,9 +2,9 @@
 # Builds everything (both programs, the stand-ins, the tests) and runs the tests under Mono and Xvfb.
 set -e
 cd "$(dirname "${BASH_SOURCE[0]}")"
-export MONO_IOMAP=all
 dotnet build 002_GarriRa/src/GarriRa.vbproj -nologo -v q
 dotnet build tests/Tests.vbproj -nologo -v q
+source stubs/instalacion.sh
 bash stubs/servicios.sh --recargar
 set +e
 xvfb-run -a mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe \

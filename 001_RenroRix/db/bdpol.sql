@@ -303,8 +303,10 @@ CREATE TABLE PolCotPro (
     PolCotPro_Ord int
 );
 
+-- Cve is char(3) like PolCotPro_Cnf: the pickers copy aCve into a 3-character box (MaxLength 3)
+-- that looks the package up only when full, so an int key ("001" -> 1) never expands.
 CREATE TABLE PolCotCnf (
-    PolCotCnf_Cve int NOT NULL,
+    PolCotCnf_Cve char(3) NOT NULL,
     PolCotCnf_Des char(40),
     PRIMARY KEY (PolCotCnf_Cve)
 );

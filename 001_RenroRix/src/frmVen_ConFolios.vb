@@ -62,10 +62,10 @@ Public Class frmVen_ConFolios
     Dim intFol As Integer
 
     Private Sub frmVen_ConFolios_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        bLoad = False
         mintFol = 0
         Exhibe_grid()
         Inicializar_Filtros()
+        bLoad = False
         txtDes.Focus()
     End Sub
 

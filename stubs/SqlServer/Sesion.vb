@@ -197,7 +197,7 @@ Friend Class Sesion
             Using cmd As New MySqlCommand(Traductor.Traducir(texto, cnn), cnn)
                 If parametros IsNot Nothing Then
                     For Each p In parametros
-                        cmd.Parameters.AddWithValue(p.Key, p.Value)
+                        cmd.Parameters.AddWithValue(p.Key, If(TypeOf p.Value Is String, Traductor.Fecha(CStr(p.Value)), p.Value))
                     Next
                 End If
                 Using rdr = cmd.ExecuteReader()

@@ -6,17 +6,21 @@ Friend Module Traductor
 
     Private Const Op As RegexOptions = RegexOptions.IgnoreCase Or RegexOptions.Singleline
 
+    ' Dates as the code writes them, in literals and in string parameters: 'yyyyMMdd HH:mm:ss', and
+    ' ToShortDateString's 'M/d/yyyy' (SQL Server's us_english mdy; 'd/M/yyyy' when the first number can't be a month).
+    Public Function Fecha(texto As String) As String
+        texto = Regex.Replace(texto, "^(\d{4})(\d{2})(\d{2})\s+(\d{1,2}:\d{2}(?::\d{2}(?:\.\d+)?)?)$", "$1-$2-$3 $4")
+        Return Regex.Replace(texto, "^(\d{1,2})/(\d{1,2})/(\d{4})$",
+            Function(m) If(CInt(m.Groups(1).Value) > 12, $"{m.Groups(3)}-{m.Groups(2)}-{m.Groups(1)}", $"{m.Groups(3)}-{m.Groups(1)}-{m.Groups(2)}"))
+    End Function
+
     Public Function Traducir(sql As String, cnn As MySqlConnection) As String
         ' Odd parts are 'string literals', even parts the SQL around them.
         Dim partes = Regex.Split(sql, "('(?:[^']|'')*')")
         Dim esCrearTabla = Regex.IsMatch(sql, "^\s*CREATE\s+TABLE\b", Op)
         For i = 0 To partes.Length - 1
             If i Mod 2 = 1 Then
-                ' Dates as the code writes them: 'yyyyMMdd HH:mm:ss', and ToShortDateString's 'M/d/yyyy'
-                ' (SQL Server's us_english mdy; 'd/M/yyyy' when the first number can't be a month).
-                partes(i) = Regex.Replace(partes(i), "^'(\d{4})(\d{2})(\d{2})\s+(\d{1,2}:\d{2}(?::\d{2}(?:\.\d+)?)?)'$", "'$1-$2-$3 $4'")
-                partes(i) = Regex.Replace(partes(i), "^'(\d{1,2})/(\d{1,2})/(\d{4})'$",
-                    Function(m) If(CInt(m.Groups(1).Value) > 12, $"'{m.Groups(3)}-{m.Groups(2)}-{m.Groups(1)}'", $"'{m.Groups(3)}-{m.Groups(1)}-{m.Groups(2)}'"))
+                partes(i) = "'" & Fecha(partes(i).Substring(1, partes(i).Length - 2)) & "'"
             Else
                 partes(i) = Regex.Replace(partes(i), "\[([^\]]*)\]", "`$1`")
                 partes(i) = Regex.Replace(partes(i), "(\bdbo|`dbo`)\.", "", Op)
