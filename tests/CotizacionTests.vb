@@ -10,16 +10,6 @@ Public Class CotizacionTests
 
     Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
 
-    ''' <summary>Lo que el código lee en esta máquina: la carpeta del PDF (unidad de CurDir) y GarriRa.Exe bajo Program Files.</summary>
-    Private Shared Sub PreparaCarpetas()
-        Directory.CreateDirectory(Mid(CurDir(), 1, 2) & "/AltamarDocs/Cotizaciones")
-        Dim strExe = "/Norte Software/Ventas/GarriRa.Exe"
-        If Not File.Exists(strExe) Then
-            Directory.CreateDirectory("/Norte Software/Ventas")
-            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../002_GarriRa/src/bin/Debug/net48/GarriRa.exe"), strExe)
-        End If
-    End Sub
-
     Private Shared Sub Sembrar()
         Limpiar()
         Escalar("BDPol", "INSERT INTO PolCotGpo VALUES (97, 'Equipo prueba'), (98, 'Servicio prueba')")
@@ -96,7 +86,6 @@ Public Class CotizacionTests
 
     Private Shared Function AbreCotizar() As Form
         PreparaModulo()
-        PreparaCarpetas()
         mZon1 = "001" : mMet = 1
         Dim frm As New frmVen_Cotizar2
         frm.Show()
@@ -230,7 +219,6 @@ Public Class CotizacionTests
     <Fact>
     Public Sub ConFolios_FiltraPorClienteAgenteYFechas_ImprimeUnaYLaListaYEligeUna()
         PreparaModulo()
-        PreparaCarpetas()
         Sembrar()
         GrabaCotizacion(99901, "001", "Cliente Filtro Uno")
         GrabaCotizacion(99902, "002", "Cliente Filtro Dos")

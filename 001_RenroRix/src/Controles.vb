@@ -7,6 +7,28 @@ Public Class DataGridTextBoxColumnNoActiveCell
 
     Protected Overloads Overrides Sub Edit(ByVal source As CurrencyManager, ByVal rowNum As Integer, ByVal bounds As Rectangle, ByVal [readOnly] As Boolean, ByVal displayText As String, ByVal cellIsVisible As Boolean)
     End Sub
+
+    ' Mono (the runtime here): when a row is added to a grid's view, its DataGrid fails while moving the
+    ' current cell and keeps its private mark setting_current_cell set, so it ignores every later
+    ' CurrentRowIndex and the forms' totals read row 0 again and again. The column clears that mark each
+    ' time the grid's list changes. On .NET the field does not exist and nothing is done.
+    Private Shared ReadOnly fldMarca As Reflection.FieldInfo = GetType(DataGrid).GetField("setting_current_cell", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+
+    Protected Overrides Sub SetDataGridInColumn(ByVal value As DataGrid)
+        MyBase.SetDataGridInColumn(value)
+        If fldMarca Is Nothing OrElse value Is Nothing Then Return
+        RemoveHandler value.DataSourceChanged, AddressOf Rejilla_DataSourceChanged
+        AddHandler value.DataSourceChanged, AddressOf Rejilla_DataSourceChanged
+        Rejilla_DataSourceChanged(value, EventArgs.Empty)
+    End Sub
+
+    Private Shared Sub Rejilla_DataSourceChanged(ByVal sender As Object, ByVal e As EventArgs)
+        Dim grd = CType(sender, DataGrid)
+        Dim lst = TryCast(grd.DataSource, ComponentModel.IBindingList)
+        If lst Is Nothing Then Return
+        Dim hdl As ComponentModel.ListChangedEventHandler = Sub(o, a) fldMarca.SetValue(grd, False)
+        AddHandler lst.ListChanged, hdl
+    End Sub
 End Class
 
 Namespace Global.ControlTextBoxString

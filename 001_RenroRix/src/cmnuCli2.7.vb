@@ -512,7 +512,7 @@ Partial Public Class cmnuCli2
         End Try
         If decCms > 0 Then Grabar_Cms()
         strTipo = "A"
-        strActividad = "Alta: Venta.  Folio " & modClaveFol & " " & Format(decVta, "#,##0.00") & " " & strNomCli.Trim
+        strActividad = "Alta: Venta.  Folio " & txtFol.Text & " " & Format(decVta, "#,##0.00") & " " & lblCli.Text.Trim
         Registra_seguridad()
     End Sub
 End Class

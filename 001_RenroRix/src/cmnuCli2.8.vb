@@ -126,7 +126,7 @@ Partial Public Class cmnuCli2
                 PreparaStr(strFechaG) & "," & _
                 PreparaStr(CStr(decTca)) & "," & _
                 PreparaStr(CStr(decPiva)) & "," & _
-                PreparaStr(CStr(decIvaPre)) & "," & _
+                PreparaStr(CStr(decTotIva)) & "," & _
                 PreparaStr(strMon) & "," & _
                 PreparaStr(strTabIva) & "," & _
                 PreparaStr("0") & "," & _

@@ -593,8 +593,8 @@ Public Class frmVen_AltaFacturado
         ' bolNuevoCdx is False only after a grid row was clicked. Then the row is updated by
         ' invoice number, and its folio is overwritten with the current folio.
         If Not bolNuevoCdx Then
-            strCdx = "UPDATE PolFdo SET PolFdo_Fol = @Fol ,PolFdo_Fec = @Fec ,PolFdo_Imp = @Imp ,PolFdo_Tca = @Tca ,PolFdo_Des = @Des " & _
-                     "WHERE PolFdo_Fac = @Fac"
+            strCdx = "UPDATE PolFdo SET PolFdo_Fac = @Fac ,PolFdo_Fol = @Fol ,PolFdo_Fec = @Fec ,PolFdo_Imp = @Imp ,PolFdo_Tca = @Tca ,PolFdo_Des = @Des " & _
+                     "WHERE PolFdo_Fac = @FacAnt"
         Else
             ' The INSERT has no column list, so PolFdo's columns must stay in the order invoice,
             ' folio, date, amount, rate, description.
@@ -712,6 +712,7 @@ Public Class frmVen_AltaFacturado
         prmDatos.Add(New SqlParameter("@Imp", CObj(decImp)))
         prmDatos.Add(New SqlParameter("@Tca", CObj(decTca)))
         prmDatos.Add(New SqlParameter("@Des", ValorParam(strDesc)))
+        prmDatos.Add(New SqlParameter("@FacAnt", ValorParam(If(strFacAnt, ""))))
     End Sub
 
     Private Sub Actualiza_datos2()

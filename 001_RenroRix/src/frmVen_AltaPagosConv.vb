@@ -257,7 +257,7 @@ Partial Public Class frmVen_AltaPagosConv
                     strTipo = "R"
                     ' The activity entry is written only after the print dialog closes. Any
                     ' exception while printing or logging is caught and ignored here.
-                    strActividad = "Reporte: Pagos Convenidos.  Folio " & txtFol.Text & Chr(13) & Format(decTotDls, "#,##0.00") & " Dlls   " & Format(decTotMn, "#,##0.00") & " MN   " & strNomCli.Trim
+                    strActividad = "Reporte: Pagos Convenidos.  Folio " & txtFol.Text & Chr(13) & Format(decTotDls, "#,##0.00") & " Dlls   " & Format(decTotMn, "#,##0.00") & " MN   " & lblNomCli.Text.Trim
                     Registra_seguridad()
 
                 Catch ex As Exception

@@ -243,7 +243,7 @@ Public Class frmVen_AltaPagosReal : Inherits System.Windows.Forms.Form
                     strTipo = "R"
                     ' The audit text is built after the report dialog closes. It uses the totals
                     ' left by the last Calcula_total.
-                    strActividad = "Reporte: Pagos Realizados.  Folio " & txtFol.Text & "" & Format(decTotDls, "#,##0.00") & " Dlls   " & Format(decTotMn, "#,##0.00") & " MN   " & strNomCli.Trim
+                    strActividad = "Reporte: Pagos Realizados.  Folio " & txtFol.Text & "" & Format(decTotDls, "#,##0.00") & " Dlls   " & Format(decTotMn, "#,##0.00") & " MN   " & lblNomCli.Text.Trim
                     Call Registra_seguridad()
                 Catch ex As Exception
                 End Try

@@ -224,7 +224,7 @@ Partial Public Class frmVen_ModVta2
         End If
 
         strTipo = "M"
-        strActividad = "Modificación: Venta.  Folio " + modClaveFol + " " + Format(decVta, "#,##0.00") + " " + strNomCli.Trim
+        strActividad = "Modificación: Venta.  Folio " + txtFol.Text + " " + Format(decVta, "#,##0.00") + " " + lblCli.Text.Trim
         Registra_seguridad()
     End Sub
 

@@ -80,8 +80,9 @@ Partial Public Class frmVen_ModifVenta
             dapCdx.InsertCommand = New SqlClient.SqlCommand(strCdx, cnnBDPol)
             dapCdx.InsertCommand.Parameters.AddWithValue("@LicNva", strLicNva)
             dapCdx.InsertCommand.Parameters.AddWithValue("@LicAct", strLicAct)
-            strDatos = strCdx
-            Actualiza_datos()
+            cnnBDPol.ConnectionString = modstrcnnBDPol
+            cnnBDPol.Open()
+            dapCdx.InsertCommand.ExecuteNonQuery()
             Beep()
             ' The reported total is the count taken before the update, from vwVta.aAut, not the
             ' rows changed in PolVta.
@@ -95,6 +96,7 @@ Partial Public Class frmVen_ModifVenta
         Finally
             ' Runs on success and on error alike.
             dapCdx.Dispose()
+            cnnBDPol.Close()
         End Try
 
     End Sub

@@ -35,6 +35,7 @@ Partial Public Class Form1
                 End If
                 ErrorProv.SetError(txtIns, "")
                 Leer_Fol()
+                lblFolio.Text = StrDup(5 - Len(intFol.ToString), "0") & intFol.ToString
 
                 Try
                     strCdx = "UPDATE OpeFol SET OpeFol_FolCot = " & PreparaStr(CStr(intFol)) & " WHERE OpeFol_Cve = " & PreparaStr("0001")

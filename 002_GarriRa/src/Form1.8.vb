@@ -35,6 +35,7 @@ Partial Public Class Form1
                 ' filled.
                 bolDatGrl = False 'adicionado mes de nov/06 tomando en cuenta que la primera vez se leen datos generales
                 bolGpo = True
+                bolGrd = False
                 'la carga de txtFol, txtcli, cont, tel, formpag, desc, custom
                 cnnBDPol.ConnectionString = (modstrcnnBDPol)
                 cnnBDPol.Open()
@@ -176,6 +177,7 @@ Partial Public Class Form1
 
             If davPro.Count > 0 Then 'esto es si hay muestra de instalaciones cotizadas
                 cmbIva.SelectedIndex = 0
+                bolGrd = False
                 'la carga de txtFol, txtcli, cont, tel, formpag, desc, custom
                 cnnBDPol.ConnectionString = (modstrcnnBDPol)
                 cnnBDPol.Open()
