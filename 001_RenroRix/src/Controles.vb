@@ -13,6 +13,7 @@ Public Class DataGridTextBoxColumnNoActiveCell
     ' CurrentRowIndex and the forms' totals read row 0 again and again. The column clears that mark each
     ' time the grid's list changes. On .NET the field does not exist and nothing is done.
     Private Shared ReadOnly fldMarca As Reflection.FieldInfo = GetType(DataGrid).GetField("setting_current_cell", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+    Private Shared ReadOnly fldCelda As Reflection.FieldInfo = GetType(DataGrid).GetField("current_cell", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
 
     Protected Overrides Sub SetDataGridInColumn(ByVal value As DataGrid)
         MyBase.SetDataGridInColumn(value)
@@ -28,6 +29,8 @@ Public Class DataGridTextBoxColumnNoActiveCell
         If lst Is Nothing Then Return
         Dim hdl As ComponentModel.ListChangedEventHandler = Sub(o, a) fldMarca.SetValue(grd, False)
         AddHandler lst.ListChanged, hdl
+        ' An empty list has no current row (CurrentRowIndex -1, as on .NET), so the forms select none.
+        If lst.Count = 0 Then fldCelda.SetValue(grd, New DataGridCell(-1, 0))
     End Sub
 End Class
 
