@@ -199,7 +199,7 @@ Partial Public Class frmVen_MenuPrincipal
     Private Sub mnuVta_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuVta.Click
 
         Cursor.Current = Cursors.WaitCursor
-        Dim frmVen_ModifVentaA As New frmVen_ModifVenta
+        Dim frmVen_ModifVentaA As New frmVen_ModVta2
         frmVen_ModifVentaA.ShowDialog()
         Cursor.Current = Cursors.Default
 
