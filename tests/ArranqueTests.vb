@@ -50,11 +50,11 @@ Public Class ArranqueTests
     Public Sub Acceso_UsuarioYContrasenaCorrectosEntra()
         PreparaModulo()
         modPassword = False : modClaveUsuario = "" : modClaveUsuarioAcceso = "" : modNombreUsuarioAcceso = ""
-        Dim frm = Acceso("001", "prueba")
+        Dim frm = Acceso("0001", "prueba")
         Assert.Empty(lstMensajes)
         Assert.True(modPassword)
-        Assert.Equal("001", modClaveUsuario)
-        Assert.Equal("001", modClaveUsuarioAcceso)
+        Assert.Equal("0001", modClaveUsuario)
+        Assert.Equal("0001", modClaveUsuarioAcceso)
         Assert.Equal("Usuario de Prueba", modNombreUsuarioAcceso)
         Assert.True(frm.IsDisposed)
     End Sub
@@ -62,7 +62,7 @@ Public Class ArranqueTests
     <Fact>
     Public Sub Acceso_ContrasenaEquivocadaNoEntra()
         PreparaModulo()
-        Dim frm = Acceso("001", "otra")
+        Dim frm = Acceso("0001", "otra")
         Assert.Equal({"Usuario o contraseña incorrectos."}, lstMensajes)
         Assert.False(modPassword)
         Assert.False(frm.IsDisposed)

@@ -17,7 +17,7 @@ Public Class ClasesTests
         strTipo = "R" : strActividad = strMarca
         Registra_seguridad()
         Try
-            Assert.Equal("001|38|R|Usuario de Prueba", CStr(Escalar(modstrBDSEG, _
+            Assert.Equal("0001|38|R|Usuario de Prueba", CStr(Escalar(modstrBDSEG, _
                 "SELECT CONCAT(SegBitacora_Usu, '|', SegBitacora_Sis, '|', SegBitacora_Tip, '|', SegBitacora_Nom) FROM SegBitacora WHERE SegBitacora_Act = '" & strMarca & "'")))
         Finally
             Escalar(modstrBDSEG, "DELETE FROM SegBitacora WHERE SegBitacora_Act = '" & strMarca & "'")

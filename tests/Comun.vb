@@ -15,7 +15,7 @@ Public Module Comun
         modstrBDOpe = "BDOpe_000001_2026" : modstrBDCxc = "BDCxc_000001_2026" : modstrBDCnt = "BDCnt_000001_2026"
         modstrCnnBDSEG = Conexion(modstrBDSEG) : modstrcnnBDPol = Conexion(modstrBDPol) : modstrcnnBDOpe = Conexion(modstrBDOpe)
         modstrcnnBDCxc = Conexion(modstrBDCxc) : modstrcnnBDCnt = Conexion(modstrBDCnt)
-        modClaveUsuario = "001" : modClaveUsuarioAcceso = "001" : modNombreUsuarioAcceso = "Usuario de Prueba"
+        modClaveUsuario = "0001" : modClaveUsuarioAcceso = "0001" : modNombreUsuarioAcceso = "Usuario de Prueba"
         modNombreEmpresa = "Empresa de Prueba" : modAccesoAutorizado = True : modPassword = True
         modOpciones = StrDup(100, "1") : mVecPol = StrDup(100, "0") : modVecFac = StrDup(250, "0") : modTca = 1D
     End Sub

@@ -115,7 +115,7 @@ Public Class ConsultasTests
     <Fact>
     Public Sub ConsultarUsuarios_DobleClicDevuelveElAgenteEnModClave()
         Ejecuta("BDSeg", "INSERT INTO SegUsuarios VALUES ('9881', 'x', 'AGENTE CONSULTAS OCHO')")
-        modClave = "001"
+        modClave = "0001"
         Dim frm As New frmVen_ConsultarUsuarios
         Dim grd = Abre(frm, "consultas ocho", "grdUsu")
         Assert.Equal("1", Ctl(frm, "lblReg").Text)
@@ -126,12 +126,12 @@ Public Class ConsultasTests
     <Fact>
     Public Sub ConsultarUsuarios_CerrarSinElegirDejaElAgenteQueHabia()
         ' frmVen_Cotizar2 copia modClave a su caja de agente al cerrar la consulta.
-        modClave = "001"
+        modClave = "0001"
         Dim frm As New frmVen_ConsultarUsuarios
         frm.Show()
         Application.DoEvents()
         frm.Close()
-        Assert.Equal("001", modClave)
+        Assert.Equal("0001", modClave)
     End Sub
 
     <Fact>

@@ -186,7 +186,7 @@ Public Class CotizacionTests
     <Fact>
     Public Sub Cotizar_FolioAnterior_CargaSusLineasPorConFoliosSinCambiarElFolio()
         Sembrar()
-        GrabaCotizacion(99901, "001", "Cliente Anterior")
+        GrabaCotizacion(99901, "0001", "Cliente Anterior")
         Dialogos.CierraMensajes()
         Dim frm = AbreCotizar()
         Dim strFolio = CType(Ctl(frm, "lblFolio"), Label).Text
@@ -220,9 +220,9 @@ Public Class CotizacionTests
     Public Sub ConFolios_FiltraPorClienteAgenteYFechas_ImprimeUnaYLaListaYEligeUna()
         PreparaModulo()
         Sembrar()
-        GrabaCotizacion(99901, "001", "Cliente Filtro Uno")
+        GrabaCotizacion(99901, "0001", "Cliente Filtro Uno")
         GrabaCotizacion(99902, "002", "Cliente Filtro Dos")
-        GrabaCotizacion(99903, "001", "Otro Cliente")
+        GrabaCotizacion(99903, "0001", "Otro Cliente")
         Dialogos.CierraMensajes("frmVen_ImpReportes")
         Dim frm As New frmVen_ConFolios
         Try
@@ -232,7 +232,7 @@ Public Class CotizacionTests
             CType(Ctl(frm, "dtpFechaIni"), DateTimePicker).Value = Today.AddDays(-1)
             CType(Ctl(frm, "dtpFechaFin"), DateTimePicker).Value = Today.AddDays(1)
             CType(Ctl(frm, "txtDes"), TextBox).Text = "Cliente Filtro"
-            Tecla(frm, "txtAge", "001")
+            Tecla(frm, "txtAge", "0001")
             Assert.Equal({99901}, dav.Cast(Of DataRowView).Select(Function(r) CInt(r("aFol"))).Where(Function(f) f >= 99901 AndAlso f <= 99903).ToArray())
 
             ' Imprime la seleccionada (36) y la lista (39).
@@ -263,7 +263,7 @@ Public Class CotizacionTests
     <Fact>
     Public Sub ConFolios_AlAbrir_MuestraSoloLasDelUsuario()
         PreparaModulo()
-        GrabaCotizacion(99901, "001", "Cliente Propio")
+        GrabaCotizacion(99901, "0001", "Cliente Propio")
         GrabaCotizacion(99902, "002", "Cliente Ajeno")
         Dim frm As New frmVen_ConFolios
         Try

@@ -147,7 +147,7 @@ Public Class GarriraTests
 
     <Fact>
     Public Sub Arranque_UsuarioSembrado_AbreLaCotizacionConTasasInsumosGruposYFolio()
-        Abre("001", "prueba")
+        Abre("0001", "prueba")
 
         Assert.True(frm.Visible)
         Dim cmbIva = CType(Caja("cmbIva"), ComboBox)
@@ -165,7 +165,7 @@ Public Class GarriraTests
 
     <Fact>
     Public Sub Arranque_ContrasenaErronea_CierraElPrograma()
-        Abre("001", "mala")
+        Abre("0001", "mala")
 
         Assert.Contains("Usuario o contraseña incorrectos.", Dialogos.Mensajes)
         Assert.Equal(2, intIntentos)
@@ -175,7 +175,7 @@ Public Class GarriraTests
 
     <Fact>
     Public Sub Cotizar_DosInsumosPorClave_TasasDeIvaYTotales()
-        Abre("001", "prueba")
+        Abre("0001", "prueba")
         CType(Caja("cmbZona"), ComboBox).SelectedIndex = 0   ' Interior: el vector del insumo elige la tasa
 
         Renglon("980001", "2", "10")     ' 2 × 1,500 − 10 % = 2,700 al 16 %
@@ -192,7 +192,7 @@ Public Class GarriraTests
 
     <Fact>
     Public Sub GrabarEImprimir_EscribeLaCotizacionAvanzaElFolioEImprimeEl36()
-        Abre("001", "prueba")
+        Abre("0001", "prueba")
         CType(Caja("cmbZona"), ComboBox).SelectedIndex = 0
         DatosCliente()
         Caja("txtObs").Text = "Obs G"
@@ -222,7 +222,7 @@ Public Class GarriraTests
 
     <Fact>
     Public Sub PaqueteDeConfiguracion_DobleClicAgregaSusRenglones()
-        Abre("001", "prueba")
+        Abre("0001", "prueba")
         Dim grdCnf = CType(Caja("grdCnf"), DataGrid)
         Dim davCnf = CType(Campo(frm, "davCnf"), DataView)
         grdCnf.CurrentRowIndex = davCnf.Cast(Of DataRowView).ToList.FindIndex(Function(r) CInt(r("aCve")) = 981)
@@ -246,7 +246,7 @@ Public Class GarriraTests
 
     <Fact>
     Public Sub DescuentoDeGrupo_SeAplicaSoloAlGrupoElegido()
-        Abre("001", "prueba")
+        Abre("0001", "prueba")
         Grupo(91) : Renglon("980001", "2", "")
         Grupo(92) : Renglon("980003", "1", "")
         Grupo(91)
@@ -266,10 +266,10 @@ Public Class GarriraTests
 
     <Fact>
     Public Sub CargarCotizacionAnterior_DesdeConFolios_CopiaSusRenglones()
-        Ejecuta("INSERT INTO PolCotCot VALUES (99001, NOW(), '001', '" & Cliente & "', 'Contacto Anterior', 'a@cliente.example', '5550002', 3300, 528, 3828, 'Contado', NOW(), '99001', 528, 0, 0, 'Obs anterior', 'Ref anterior')")
+        Ejecuta("INSERT INTO PolCotCot VALUES (99001, NOW(), '0001', '" & Cliente & "', 'Contacto Anterior', 'a@cliente.example', '5550002', 3300, 528, 3828, 'Contado', NOW(), '99001', 528, 0, 0, 'Obs anterior', 'Ref anterior')")
         Ejecuta("INSERT INTO PolCotCdx VALUES (99001,'980001','CAMARA PRUEBA G',2,1500,480,91,1,0,0,0,16,3000,'HARDWARE PRUEBA G','Usuario de Prueba')," &
                 "(99001,'980003','LICENCIA PRUEBA G',1,300,48,92,2,0,0,0,16,300,'SOFTWARE PRUEBA G','Usuario de Prueba')")
-        Abre("001", "prueba")
+        Abre("0001", "prueba")
         intFolioElegido = 99001
 
         Llama(frm, "lblFolio_Click", Caja("lblFolio"), EventArgs.Empty)
@@ -289,7 +289,7 @@ Public Class GarriraTests
         For Each intG In {3, 4}
             Ejecuta("INSERT INTO PolCotGpo SELECT " & intG & ", 'PRUEBA G' FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM PolCotGpo WHERE PolCotGpo_Cve = " & intG & ")")
         Next
-        Abre("001", "prueba")
+        Abre("0001", "prueba")
         DatosCliente()
         Grupo(3) : Renglon("980001", "1", "")
         Grupo(4) : Renglon("980003", "1", "")
@@ -306,7 +306,7 @@ Public Class GarriraTests
 
     <Fact>
     Public Sub PaqueteTrasElegirUnRenglon_AgregaRenglonesSinSobrescribirlo()
-        Abre("001", "prueba")
+        Abre("0001", "prueba")
         Renglon("980002", "1", "")
         Dim grdCdx = CType(Caja("grdCdx"), DataGrid)
         grdCdx.CurrentRowIndex = 0
@@ -321,7 +321,7 @@ Public Class GarriraTests
 
     <Fact>
     Public Sub GrabarSinCliente_MarcaElCampoYNoGraba()
-        Abre("001", "prueba")
+        Abre("0001", "prueba")
         Renglon("980001", "1", "")
 
         Boton(6)
@@ -334,7 +334,7 @@ Public Class GarriraTests
 
     <Fact>
     Public Sub ClaveDeInsumoDesconocida_MarcaInsumoInvalido()
-        Abre("001", "prueba")
+        Abre("0001", "prueba")
 
         Caja("txtIns").Text = "999999"
 

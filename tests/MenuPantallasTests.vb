@@ -64,7 +64,7 @@ Public Class MenuPantallasTests
 
     Private Shared Sub Bitacora(ByVal strFec As String, ByVal strAct As String)
         Escalar("BDSeg", "INSERT INTO SegBitacora (SegBitacora_Fec, SegBitacora_Usu, SegBitacora_Nom, SegBitacora_Sis, SegBitacora_Tip, SegBitacora_Act) " &
-                "VALUES ('" & strFec & "', '001', 'Usuario de Prueba', '38', 'R', '" & strAct & "')")
+                "VALUES ('" & strFec & "', '0001', 'Usuario de Prueba', '38', 'R', '" & strAct & "')")
     End Sub
 
     <Fact>

@@ -43,10 +43,10 @@ CREATE TABLE SegBitacora (
 );
 
 -- Usuario de prueba.
-INSERT INTO SegUsuarios VALUES ('001', 'prueba', 'Usuario de Prueba');
+INSERT INTO SegUsuarios VALUES ('0001', 'prueba', 'Usuario de Prueba');
 
--- Opciones del usuario '001' en el sistema 38: todas habilitadas salvo la 25 (diálogo de año).
-INSERT INTO SegOpciones VALUES ('00138', 'Usuario de Prueba',
+-- Opciones del usuario '0001' en el sistema 38: todas habilitadas salvo la 25 (diálogo de año).
+INSERT INTO SegOpciones VALUES ('000138', 'Usuario de Prueba',
     CONCAT(REPEAT('1', 24), '0', REPEAT('1', 75)));
 
 -- Año de operación 2026 para todos los sistemas (el 38 ocupa las posiciones 149-152).
