@@ -337,23 +337,26 @@ Public Class frmVen_AltaIns
         '--- datFec Variable tipo Date DateTime de la fecha
         strIns = "SELECT * FROM PolCotIns WHERE PolCotIns_Ins = " & PreparaStr(strCveIns)
         Leer_CotIns()
-        ' These writes go to the grid's current row. Any failure is ignored and saving carries on.
-        intI = grdIns.CurrentRowIndex
-        Try
-            davIns(intI)("aPre") = decPre
-        Catch exa As Exception
-        End Try
-        Asignar_strvec()
-        Try
-            davIns(intI)("aVec") = strVec
-        Catch exa As Exception
-        End Try
-        Try
-            davIns(intI)("aCto") = decCto
-        Catch exa As Exception
-        End Try
+        ' These writes go to the grid's current row, so only for an item that exists; a new item
+        ' keeps the margin Exhibe_Porc worked out. Any failure is ignored and saving carries on.
+        If bolExisteIns Then
+            intI = grdIns.CurrentRowIndex
+            Try
+                davIns(intI)("aPre") = decPre
+            Catch exa As Exception
+            End Try
+            Asignar_strvec()
+            Try
+                davIns(intI)("aVec") = strVec
+            Catch exa As Exception
+            End Try
+            Try
+                davIns(intI)("aCto") = decCto
+            Catch exa As Exception
+            End Try
 
-        Calcular_decPor()
+            Calcular_decPor()
+        End If
         Registra_EnGridIns()
         ' The grid row is updated before the database write, so a failed write still leaves the
         ' edited values on screen until the next reload.
