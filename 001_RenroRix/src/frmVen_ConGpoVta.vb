@@ -151,6 +151,7 @@ Public Class frmVen_ConGpoVta
             Case 2   'Exhibe todos los registros
                 Cursor.Current = Cursors.WaitCursor
                 Inicializar_filtros()
+                Procesa_grid()
                 txtGpo.Focus()
                 Cursor.Current = Cursors.Default
 

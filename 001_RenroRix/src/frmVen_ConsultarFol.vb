@@ -842,7 +842,9 @@ Public Class frmVen_ConsultarFol
 
     Private Sub grdFol_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdFol.DoubleClick
 
-        If grdFol.CurrentRowIndex <> -1 Then
+        ' With chkSta or chkInc checked a double click toggles the status; otherwise it inserts the
+        ' folio, as the grid's tooltip says.
+        If grdFol.CurrentRowIndex <> -1 And (chkSta.Checked Or chkInc.Checked) Then
             ' Try para capturar la clave del folio
             Try
 
@@ -859,8 +861,7 @@ Public Class frmVen_ConsultarFol
             End Try
 
             ' With chkSta, a status of 0 becomes 1 and any other becomes 0. With chkInc, 0 becomes
-            ' 2 and any other becomes 0. With neither checked, the UPDATE writes back the current
-            ' status.
+            ' 2 and any other becomes 0.
             If chkSta.Checked = True Then
                 If strSta = "0" Then
                     strSta = "1"

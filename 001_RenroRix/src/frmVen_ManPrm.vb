@@ -160,6 +160,15 @@ Public Class frmVen_ManPrm
         txtCap.Text = Format(decCap, "#,##0.00")
     End Sub
 
+    Private Sub txtTca_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTca.LostFocus
+        Try
+            decTca = CDec(txtTca.Text)
+        Catch ex As Exception
+            decTca = 1
+        End Try
+        txtTca.Text = Format(decTca, "##0.0000")
+    End Sub
+
     Private Sub Inicializar_camposTxt()
         txtPos.Text = ""
         txtMp.Text = ""
@@ -792,6 +801,9 @@ Public Class frmVen_ManPrm
         Cursor.Current = Cursors.WaitCursor
         Call Cargar_Hs()
 
+        ' The repair keys its updates by its own strClave, so the field that keys the saved flags
+        ' stays "0001".
+        Dim strClave As String
         If davHse.Count > 0 Then
             cnnBDPol.ConnectionString = modstrcnnBDPol
             cnnBDPol.Open()
@@ -801,8 +813,6 @@ Public Class frmVen_ManPrm
                 Try
                     dr1 = dasHse.Tables("grdHse").Rows(intI)
                     Try
-                        ' This overwrites strClave, the same field that keys the OpePrm and PolPrm
-                        ' flag updates in Grabar_parametros.
                         strClave = CStr(dr1("PolHse_Cve"))
                     Catch ex As Exception
                         strClave = ""

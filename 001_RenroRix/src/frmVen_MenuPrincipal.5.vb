@@ -476,9 +476,9 @@ Partial Public Class frmVen_MenuPrincipal
 
         'Verifica el caso para autorización de opciones
         If Mid$(modOpciones, 1, 1) = "1" Then
-            tbaPrincipal.Buttons(6).Enabled = True
+            tbaPrincipal.Buttons(2).Enabled = True
         Else
-            tbaPrincipal.Buttons(6).Enabled = False
+            tbaPrincipal.Buttons(2).Enabled = False
 
         End If
 
@@ -508,8 +508,8 @@ Partial Public Class frmVen_MenuPrincipal
 
             Case 6
                 'Llamar al sistema multimedia SieWcm
-                Grabar_IntSel()
                 Try
+                    Grabar_IntSel()
                     proProc = New Process()
                     proProc.StartInfo.FileName = strPF & modPathDirUti & "\SieWcm"
                     proProc.StartInfo.WindowStyle = ProcessWindowStyle.Normal ' Normal
