@@ -362,6 +362,10 @@ Public Class ConsultasVentasTests
                 Pulsa(frm, 2)
                 Assert.Equal("", Ctl(frm, "txtAno").Text)
                 Assert.Equal(intTodos, Vista(frm).Count)
+                ' Un filtro sin coincidencias deja la rejilla vacía, sin renglón actual que seleccionar.
+                Ctl(frm, "txtGpo").Text = "9Z"
+                Assert.Equal(0, Vista(frm).Count)
+                Assert.DoesNotContain("Index was outside the bounds of the array.", Dialogos.Mensajes)
             End Sub)
     End Sub
 

@@ -27,9 +27,14 @@ Public Class DataGridTextBoxColumnNoActiveCell
         Dim grd = CType(sender, DataGrid)
         Dim lst = TryCast(grd.DataSource, ComponentModel.IBindingList)
         If lst Is Nothing Then Return
-        Dim hdl As ComponentModel.ListChangedEventHandler = Sub(o, a) fldMarca.SetValue(grd, False)
+        Dim hdl As ComponentModel.ListChangedEventHandler = Sub(o, a) SueltaRejilla(grd, lst)
         AddHandler lst.ListChanged, hdl
-        ' An empty list has no current row (CurrentRowIndex -1, as on .NET), so the forms select none.
+        SueltaRejilla(grd, lst)
+    End Sub
+
+    ' An empty list has no current row (CurrentRowIndex -1, as on .NET), so the forms select none.
+    Private Shared Sub SueltaRejilla(ByVal grd As DataGrid, ByVal lst As ComponentModel.IBindingList)
+        fldMarca.SetValue(grd, False)
         If lst.Count = 0 Then fldCelda.SetValue(grd, New DataGridCell(-1, 0))
     End Sub
 End Class
