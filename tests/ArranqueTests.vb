@@ -1,30 +1,14 @@
 ' Pruebas del arranque de RenroRix: la puerta de licencia, el acceso de usuario y el año de trabajo.
 Public Class ArranqueTests
 
-    ' Textos de los MessageBox que se cerraron solos durante la prueba.
-    Private lstMensajes As New List(Of String)
-    Private WithEvents tmrCierra As New Timer With {.Interval = 200}
-
-    ''' <summary>Cierra cada MessageBox abierto (en Mono es una forma MessageBoxForm) y guarda su texto.</summary>
-    Private Sub tmrCierra_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrCierra.Tick
-        For Each frm As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form))
-            If frm.GetType.Name = "MessageBoxForm" Then
-                Dim fldTexto = frm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                lstMensajes.Add(If(fldTexto Is Nothing, frm.Text, CStr(fldTexto.GetValue(frm))))
-                frm.Close()
-            End If
-        Next
-    End Sub
-
     Private Function Acceso(ByVal strUsuario As String, ByVal strPassword As String) As frmPol_Acceso
         Dim frm As New frmPol_Acceso
         frm.Show()
         Application.DoEvents()
         frm.Controls("txtUsuario").Text = strUsuario
         frm.Controls("txtPassword").Text = strPassword
-        tmrCierra.Start()
+        Dialogos.CierraMensajes()
         CType(frm.Controls("btnAceptar"), Button).PerformClick()
-        tmrCierra.Stop()
         Application.DoEvents()
         Return frm
     End Function
@@ -33,15 +17,14 @@ Public Class ArranqueTests
     Public Sub Arranque_SeDetieneEnLaLicenciaSinSsDat()
         modAccesoAutorizado = False
         Dim frm As New frmVen_MenuPrincipal
-        tmrCierra.Start()
+        Dialogos.CierraMensajes()
         Try
             frm.Show()
         Catch ex As NullReferenceException When frm.IsDisposed
             ' Mono (XplatUIX11.SetMenu) falla al seguir creando una forma que su Load ya cerró.
         End Try
         Application.DoEvents()
-        tmrCierra.Stop()
-        Assert.Contains("No localizó el archivo ss.dat" & Chr(13) & "Comuniquese a Valdora...", lstMensajes)
+        Assert.Contains("No localizó el archivo ss.dat" & Chr(13) & "Comuniquese a Valdora...", Dialogos.Mensajes)
         Assert.True(frm.IsDisposed)
         Assert.False(modAccesoAutorizado)
     End Sub
@@ -51,7 +34,7 @@ Public Class ArranqueTests
         PreparaModulo()
         modPassword = False : modClaveUsuario = "" : modClaveUsuarioAcceso = "" : modNombreUsuarioAcceso = ""
         Dim frm = Acceso("0001", "prueba")
-        Assert.Empty(lstMensajes)
+        Assert.Empty(Dialogos.Mensajes)
         Assert.True(modPassword)
         Assert.Equal("0001", modClaveUsuario)
         Assert.Equal("0001", modClaveUsuarioAcceso)
@@ -63,7 +46,7 @@ Public Class ArranqueTests
     Public Sub Acceso_ContrasenaEquivocadaNoEntra()
         PreparaModulo()
         Dim frm = Acceso("0001", "otra")
-        Assert.Equal({"Usuario o contraseña incorrectos."}, lstMensajes)
+        Assert.Equal({"Usuario o contraseña incorrectos."}, Dialogos.Mensajes)
         Assert.False(modPassword)
         Assert.False(frm.IsDisposed)
         frm.Close()
@@ -73,7 +56,7 @@ Public Class ArranqueTests
     Public Sub Acceso_SinUsuarioNoEntra()
         PreparaModulo()
         Dim frm = Acceso("", "prueba")
-        Assert.Equal({"Capture su clave de usuario."}, lstMensajes)
+        Assert.Equal({"Capture su clave de usuario."}, Dialogos.Mensajes)
         Assert.False(modPassword)
         frm.Close()
     End Sub
