@@ -23,34 +23,11 @@ Public Class CatalogoTests
         Ejecuta(BDO, "DELETE FROM OpeIns WHERE OpeIns_Cve IN ('960001','960002')")
     End Sub
 
-    Private Shared Sub Ejecuta(ByVal strBD As String, ByVal strSql As String)
-        Using cnn As New SqlConnection(Conexion(strBD))
-            cnn.Open()
-            For Each s In strSql.Split(";"c)
-                If s.Trim <> "" Then
-                    Using cmd As New SqlCommand(s, cnn)
-                        cmd.ExecuteNonQuery()
-                    End Using
-                End If
-            Next
-        End Using
-    End Sub
-
     ''' <summary>Dos insumos del catálogo (100/80 y 25.50/10) en el grupo 961.</summary>
     Private Shared Sub CreaInsumos()
         Ejecuta("BDPol", "INSERT INTO PolCotGpo VALUES (961,'GRUPO CATALOGO')")
         Ejecuta("BDPol", "INSERT INTO PolCotIns VALUES ('960001','CAMARA CATALOGO',100,NULL,961,0,80,'2026-01-05',1,'00000',1,0), ('960002','CABLE CATALOGO',25.5,NULL,961,0,10,'2026-01-05',0,'00000',1,0)")
     End Sub
-
-    Private Shared Function Llama(ByVal frm As Object, ByVal strNombre As String, ParamArray args As Object()) As Object
-        Return frm.GetType.GetMethod(strNombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(frm, args)
-    End Function
-
-    Private Shared Function Campo(ByVal frm As Object, ByVal strNombre As String) As Object
-        Dim f = frm.GetType.GetField(strNombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
-        If f IsNot Nothing Then Return f.GetValue(frm)
-        Return frm.GetType.GetProperty(strNombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(frm)
-    End Function
 
     Private Shared Function Caja(ByVal frm As Object, ByVal strNombre As String) As Control
         Return CType(Campo(frm, strNombre), Control)

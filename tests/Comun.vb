@@ -20,6 +20,34 @@ Public Module Comun
         modOpciones = StrDup(100, "1") : mVecPol = StrDup(100, "0") : modVecFac = StrDup(250, "0") : modTca = 1D
     End Sub
 
+    ''' <summary>Ejecuta en una base las sentencias separadas por ";".</summary>
+    Public Sub Ejecuta(ByVal strBD As String, ByVal strSql As String)
+        Using cnn As New SqlConnection(Conexion(strBD))
+            cnn.Open()
+            For Each s In strSql.Split(";"c)
+                If s.Trim <> "" Then
+                    Using cmd As New SqlCommand(s, cnn)
+                        cmd.ExecuteNonQuery()
+                    End Using
+                End If
+            Next
+        End Using
+    End Sub
+
+    Private Const Miembros As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance
+
+    ''' <summary>Llama a un método de una forma (sus manejadores son privados), como lo haría su evento.</summary>
+    Public Function Llama(ByVal obj As Object, ByVal strNombre As String, ParamArray args As Object()) As Object
+        Return obj.GetType.GetMethod(strNombre, Miembros).Invoke(obj, args)
+    End Function
+
+    ''' <summary>Un campo o control de una forma por su nombre.</summary>
+    Public Function Campo(ByVal obj As Object, ByVal strNombre As String) As Object
+        Dim fld = obj.GetType.GetField(strNombre, Miembros)
+        If fld IsNot Nothing Then Return fld.GetValue(obj)
+        Return obj.GetType.GetProperty(strNombre, Miembros).GetValue(obj)
+    End Function
+
     ''' <summary>Ejecuta una consulta escalar en una base (para comprobar lo que grabó un trabajo).</summary>
     Public Function Escalar(ByVal strBD As String, ByVal strSql As String) As Object
         Using cnn As New SqlConnection(Conexion(strBD))

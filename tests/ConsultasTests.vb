@@ -25,23 +25,6 @@ Public Class ConsultasTests
         Ejecuta("BDPol", "DELETE FROM PolVta WHERE PolVta_Fol = '98800001'; DELETE FROM PolIns WHERE PolIns_Fol = '98800001'")
     End Sub
 
-    Private Shared Sub Ejecuta(ByVal strBD As String, ByVal strSql As String)
-        Using cnn As New SqlConnection(Conexion(strBD))
-            cnn.Open()
-            For Each s In strSql.Split(";"c)
-                If s.Trim <> "" Then
-                    Using cmd As New SqlCommand(s, cnn)
-                        cmd.ExecuteNonQuery()
-                    End Using
-                End If
-            Next
-        End Using
-    End Sub
-
-    Private Shared Function Llama(ByVal frm As Object, ByVal strNombre As String, ParamArray args As Object()) As Object
-        Return frm.GetType.GetMethod(strNombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(frm, args)
-    End Function
-
     Private Shared Function Ctl(ByVal frm As Form, ByVal strNombre As String) As Control
         Return frm.Controls.Find(strNombre, True)(0)
     End Function

@@ -49,29 +49,6 @@ Public Class ConsultasVentasTests
         Ejecuta(BDO, BORRA_OPE)
     End Sub
 
-    Private Shared Sub Ejecuta(ByVal strBD As String, ByVal strSql As String)
-        Using cnn As New SqlConnection(Conexion(strBD))
-            cnn.Open()
-            For Each s In strSql.Split(";"c)
-                If s.Trim <> "" Then
-                    Using cmd As New SqlCommand(s, cnn)
-                        cmd.ExecuteNonQuery()
-                    End Using
-                End If
-            Next
-        End Using
-    End Sub
-
-    Private Shared Function Llama(ByVal obj As Object, ByVal strNombre As String, ParamArray args As Object()) As Object
-        Return obj.GetType.GetMethod(strNombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(obj, args)
-    End Function
-
-    Private Shared Function Campo(ByVal obj As Object, ByVal strNombre As String) As Object
-        Dim f = obj.GetType.GetField(strNombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
-        If f IsNot Nothing Then Return f.GetValue(obj)
-        Return obj.GetType.GetProperty(strNombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(obj)
-    End Function
-
     Private Shared Function Ctl(ByVal frm As Form, ByVal strNombre As String) As Control
         Return CType(Campo(frm, strNombre), Control)
     End Function

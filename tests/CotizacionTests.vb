@@ -48,16 +48,6 @@ Public Class CotizacionTests
         Return frm.Controls.Find(strNombre, True)(0)
     End Function
 
-    Private Shared Function Campo(ByVal obj As Object, ByVal strNombre As String) As Object
-        Dim fld = obj.GetType().GetField(strNombre, Flags)
-        If fld IsNot Nothing Then Return fld.GetValue(obj)
-        Return obj.GetType().GetProperty(strNombre, Flags).GetValue(obj)
-    End Function
-
-    Private Shared Sub Llama(ByVal obj As Object, ByVal strMetodo As String, ByVal ParamArray args As Object())
-        obj.GetType().GetMethod(strMetodo, Flags).Invoke(obj, args)
-    End Sub
-
     Private Shared Sub Tecla(ByVal frm As Form, ByVal strCaja As String, ByVal strTexto As String)
         Dim txt As TextBox = Ctl(frm, strCaja)
         If strTexto IsNot Nothing Then txt.Text = strTexto

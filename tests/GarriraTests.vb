@@ -58,16 +58,6 @@ Public Class GarriraTests
         End Using
     End Sub
 
-    Private Function Llama(ByVal obj As Object, ByVal strNombre As String, ParamArray args As Object()) As Object
-        Return obj.GetType.GetMethod(strNombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(obj, args)
-    End Function
-
-    Private Function Campo(ByVal obj As Object, ByVal strNombre As String) As Object
-        Dim f = obj.GetType.GetField(strNombre, BindingFlags.NonPublic Or BindingFlags.Instance)
-        If f Is Nothing Then f = obj.GetType.GetField("_" & strNombre, BindingFlags.NonPublic Or BindingFlags.Instance)
-        Return f.GetValue(obj)
-    End Function
-
     Private Function Caja(ByVal strNombre As String) As Control
         Return frm.Controls.Find(strNombre, True)(0)
     End Function

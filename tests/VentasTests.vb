@@ -20,29 +20,7 @@ Public Class VentasTests
         Ejecuta(BDO, "DELETE FROM OpeCli WHERE OpeCli_Cve='97001'; DELETE FROM OpeIns WHERE OpeIns_Cve IN ('197001','197002'); DELETE FROM OpeZon WHERE OpeZon_Cve='970'")
     End Sub
 
-    Private Shared Sub Ejecuta(ByVal strBD As String, ByVal strSql As String)
-        Using cnn As New SqlConnection(Conexion(strBD))
-            cnn.Open()
-            For Each s In strSql.Split(";"c)
-                If s.Trim <> "" Then
-                    Using cmd As New SqlCommand(s, cnn)
-                        cmd.ExecuteNonQuery()
-                    End Using
-                End If
-            Next
-        End Using
-    End Sub
-
     ''' <summary>Llama a un miembro (privado o no) de la forma.</summary>
-    Private Shared Function Llama(ByVal frm As Object, ByVal strNombre As String, ParamArray args As Object()) As Object
-        Return frm.GetType.GetMethod(strNombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(frm, args)
-    End Function
-
-    Private Shared Function Campo(ByVal frm As Object, ByVal strNombre As String) As Object
-        Dim f = frm.GetType.GetField(strNombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
-        If f IsNot Nothing Then Return f.GetValue(frm)
-        Return frm.GetType.GetProperty(strNombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(frm)
-    End Function
 
     Private Shared Function Caja(ByVal frm As Object, ByVal strNombre As String) As Control
         Return CType(Campo(frm, strNombre), Control)
@@ -119,7 +97,6 @@ Public Class VentasTests
             Ejecuta("BDSeg", "DELETE FROM SegBitacora WHERE SegBitacora_Act LIKE 'Alta: Presupuesto %VENTAS  97001  Cliente Ventas Prueba'")
         End Try
     End Sub
-
 
     Const FOL As String = "97900001"
 
