@@ -1,14 +1,5 @@
-' Pruebas de las clases de ayuda: el importe a letra y la bitácora de seguridad.
+' Pruebas de las clases de ayuda: la bitácora de seguridad.
 Public Class ClasesTests
-
-    <Fact>
-    Public Sub ImporteAtexto_EscribeElImporteEnLetraConCentavos()
-        Dim claImpTxt As New claseImporteAtexto
-        Assert.Equal("MIL DOSCIENTOS TREINTA Y CUATRO PESOS 50/100 M.N.", claImpTxt.clase_ImporteAtexto(1234.5D))
-        Assert.Equal("UN MILLÓN QUINIENTOS VEINTIÚN MIL CIEN PESOS 07/100 M.N.", claImpTxt.clase_ImporteAtexto(1521100.07D))
-        Assert.Equal("UN MILLÓN DE PESOS 00/100 M.N.", claImpTxt.clase_ImporteAtexto(1000000D))
-        Assert.Equal("UN PESO 00/100 M.N.", claImpTxt.clase_ImporteAtexto(1D))
-    End Sub
 
     <Fact>
     Public Sub RegistraSeguridad_GrabaLaActividadEnLaBitacora()

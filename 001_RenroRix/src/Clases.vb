@@ -1,53 +1,7 @@
 Imports System.Data.SqlClient
 
-''' <summary>
-''' Convierte un importe a letra para los documentos impresos (recibos de pagos y comisiones):
-''' 1,234.50 da "MIL DOSCIENTOS TREINTA Y CUATRO PESOS 50/100 M.N.".
-''' </summary>
+''' <summary>Importe a letra de los documentos impresos; las formas sólo crean la instancia.</summary>
 Public Class claseImporteAtexto
-    Private strUnidades() As String = {"", "UN", "DOS", "TRES", "CUATRO", "CINCO", "SEIS", "SIETE", "OCHO", "NUEVE", _
-        "DIEZ", "ONCE", "DOCE", "TRECE", "CATORCE", "QUINCE", "DIECISÉIS", "DIECISIETE", "DIECIOCHO", "DIECINUEVE", _
-        "VEINTE", "VEINTIÚN", "VEINTIDÓS", "VEINTITRÉS", "VEINTICUATRO", "VEINTICINCO", "VEINTISÉIS", "VEINTISIETE", "VEINTIOCHO", "VEINTINUEVE"}
-    Private strDecenas() As String = {"", "", "", "TREINTA", "CUARENTA", "CINCUENTA", "SESENTA", "SETENTA", "OCHENTA", "NOVENTA"}
-    Private strCentenas() As String = {"", "CIENTO", "DOSCIENTOS", "TRESCIENTOS", "CUATROCIENTOS", "QUINIENTOS", _
-        "SEISCIENTOS", "SETECIENTOS", "OCHOCIENTOS", "NOVECIENTOS"}
-
-    Public Function clase_ImporteAtexto(ByVal decImporte As Decimal) As String
-        Dim lngPesos As Long, intCentavos As Integer, strMoneda As String
-        decImporte = Math.Round(decImporte, 2, MidpointRounding.AwayFromZero)
-        lngPesos = CLng(Decimal.Truncate(decImporte))
-        intCentavos = CInt((decImporte - lngPesos) * 100)
-        If lngPesos = 1 Then
-            strMoneda = " PESO "
-        ElseIf lngPesos > 0 And lngPesos Mod 1000000 = 0 Then
-            strMoneda = " DE PESOS "
-        Else
-            strMoneda = " PESOS "
-        End If
-        Return If(lngPesos = 0, "CERO", Letras(lngPesos)) & strMoneda & Format(intCentavos, "00") & "/100 M.N."
-    End Function
-
-    Private Function Letras(ByVal lngNumero As Long) As String
-        Dim strTexto As String, lngResto As Long
-        If lngNumero >= 1000000 Then
-            strTexto = If(lngNumero \ 1000000 = 1, "UN MILLÓN", Letras(lngNumero \ 1000000) & " MILLONES")
-            lngResto = lngNumero Mod 1000000
-        ElseIf lngNumero >= 1000 Then
-            strTexto = If(lngNumero \ 1000 = 1, "MIL", Letras(lngNumero \ 1000) & " MIL")
-            lngResto = lngNumero Mod 1000
-        ElseIf lngNumero = 100 Then
-            Return "CIEN"
-        ElseIf lngNumero > 100 Then
-            strTexto = strCentenas(lngNumero \ 100)
-            lngResto = lngNumero Mod 100
-        ElseIf lngNumero >= 30 Then
-            Return strDecenas(lngNumero \ 10) & If(lngNumero Mod 10 > 0, " Y " & strUnidades(lngNumero Mod 10), "")
-        Else
-            Return strUnidades(lngNumero)
-        End If
-        If lngResto > 0 Then strTexto &= " " & Letras(lngResto)
-        Return strTexto
-    End Function
 End Class
 
 ''' <summary>Carga las imágenes del logo (rutas del módulo) para el menú y las formas.</summary>
