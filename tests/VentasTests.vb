@@ -305,6 +305,46 @@ Public Class VentasTests
     End Sub
 
     <Fact>
+    Public Sub Facturado_FacturaDeOtroFolioSeRechazaTrasCancelar()
+        CreaVenta()
+        Ejecuta("BDPol", "INSERT INTO PolFdo VALUES ('00097901','" & FOL & "','2026-03-02',1000,1,'Factura 1')")
+        Dialogos.CierraMensajes()
+        Dim frm As New frmVen_AltaFacturado
+        Try
+            frm.Show() : Application.DoEvents()
+            Caja(frm, "txtFol").Text = FOL
+            ClicRenglon(frm, 0)
+            Boton(frm, 2)
+            Caja(frm, "txtFol").Text = FOL
+            Enter(frm, "txtFac", "00097901") : Enter(frm, "txtImp", "500")
+            Enter(frm, "txtTca", "1") : Enter(frm, "txtDes", "Factura repetida")
+            Assert.Contains(Dialogos.Mensajes, Function(m) m.StartsWith("Esta factura 00097901, ya está asignada a:"))
+            Assert.Equal(1L, CLng(Escalar("BDPol", "SELECT COUNT(*) FROM PolFdo WHERE PolFdo_Fac='00097901'")))
+        Finally
+            frm.Close()
+            BorraVenta(FOL)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RegistrarVenta_SinIvaYConIvaDeLaZona()
+        Dim frm As New cmnuCli2
+        Try
+            frm.Show() : Application.DoEvents()
+            Caja(frm, "txtCli").Text = "97001"
+            Application.DoEvents()
+            Assert.Equal("16.00", Caja(frm, "txtPiva").Text)
+            Dim chkIva = CType(Campo(frm, "chkIva"), CheckBox)
+            chkIva.Checked = True
+            Assert.Equal("0.00", Caja(frm, "txtPiva").Text)
+            chkIva.Checked = False
+            Assert.Equal("16.00", Caja(frm, "txtPiva").Text)
+        Finally
+            frm.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub RegistrarVenta_SinClienteOSaldosDiferentesNoGraba()
         Dialogos.CierraMensajes("frmVen_ImpReportes")
         Dim intAntes = CInt(Escalar("BDPol", "SELECT COUNT(*) FROM PolVta"))

@@ -472,7 +472,29 @@ Partial Public Class cmnuCli2
     End Sub
 
     Private Sub Leer_Iva()
+        Try
+            bolExisteIva = False
+            cnnBDOpe.ConnectionString = modstrcnnBDOpe
+            cnnBDOpe.Open()
 
+            strIva = "SELECT * FROM OpeIva WHERE OpeIva_Clave = @Clave"
+            cmdIva = New SqlClient.SqlCommand(strIva, cnnBDOpe)
+            cmdIva.Parameters.AddWithValue("@Clave", strTabIva)
+            darIva = cmdIva.ExecuteReader
+            If darIva.Read Then
+                Try
+                    decPiva = darIva.GetDecimal(1)
+                    txtPiva.Text = Format(decPiva, "#0.00")
+                Catch ex As Exception
+                End Try
+                bolExisteIva = True
+            End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
+        Finally
+            If Not darIva Is Nothing Then darIva.Close()
+            cnnBDOpe.Close()
+        End Try
     End Sub
 
     Private Sub Proceso_grabar()

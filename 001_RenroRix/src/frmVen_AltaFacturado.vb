@@ -273,7 +273,7 @@ Public Class frmVen_AltaFacturado
                     modDataView = davCdx
                     frmImp.ShowDialog()
                     strTipo = "R"
-                    strActividad = "Reporte: Facturado.  Folio " & txtFol.Text & " " & Format(decTotTot, "#,##0.00") & " " & strNomCli.Trim
+                    strActividad = "Reporte: Facturado.  Folio " & txtFol.Text & " " & Format(decTotTot, "#,##0.00") & " " & lblNomCli.Text.Trim
                     Registra_seguridad()
                 Catch exc As Exception
                 End Try
@@ -1010,11 +1010,12 @@ Public Class frmVen_AltaFacturado
     End Sub
 
     ''' <summary>
-    ''' Clears the invoice entry and resets the date to today. The folio and its client details
+    ''' Clears the invoice entry, and the number loaded for editing, and resets the date to today. The folio and its client details
     ''' stay.
     ''' </summary>
     Private Sub Inicializar_RegFact()
         txtFac.Text = ""
+        strFacAnt = ""
         dtpFec.Value = Today.Date
         txtImp.Text = ""
         txtTca.Text = ""

@@ -133,8 +133,8 @@ Partial Public Class Form1
         Leer_Prm()
 
         ' Mid takes the drive of the current directory, for example "C:", giving
-        ' C:\EjemploDocs\Cotizaciones. A failure to create it is ignored and startup continues.
-        strPath = Mid(CurDir(), 1, 2) + "\" + "EjemploDocs\Cotizaciones"
+        ' C:\AltamarDocs\Cotizaciones. A failure to create it is ignored and startup continues.
+        strPath = Mid(CurDir(), 1, 2) + "\" + "AltamarDocs\Cotizaciones"
         If Directory.Exists(strPath) = False Then
 
             Try
