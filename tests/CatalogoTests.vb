@@ -77,10 +77,13 @@ Public Class CatalogoTests
         Return String.Join(" / ", Dialogos.Mensajes.Where(Function(m) m <> "Index was outside the bounds of the array."))
     End Function
 
-    ''' <summary>Alta de dos insumos (con una clave corta rechazada antes), cambio de precio y borrado con doble clic.</summary>
+    ''' <summary>
+    ''' Alta de dos insumos seguidos (con una clave corta rechazada antes), cambio de precio, cambio de
+    ''' una clave existente tecleada con otro renglón seleccionado, y borrado con doble clic.
+    ''' </summary>
     <Fact>
     Public Sub AltaIns_AltaCambioBorrado()
-        Ejecuta("BDPol", "INSERT INTO PolCotGpo VALUES (961,'GRUPO CATALOGO')")
+        Ejecuta("BDPol", "INSERT INTO PolCotGpo VALUES (961,'GRUPO CATALOGO'), (962,'GRUPO CABLES')")
         Dialogos.CierraMensajes()
         Dim frm As New frmVen_AltaIns
         frm.Show() : Application.DoEvents()
@@ -94,6 +97,7 @@ Public Class CatalogoTests
             Enter(frm, "txtMn", "0")
             Enter(frm, "txtCto", "80")
             Enter(frm, "txtUnit", "100")
+            Renglon(frm, "grdGpo", "davGpo", "aCve", "962", "Click")
             Caja(frm, "txtIns").Text = "960002"
             Caja(frm, "txtDes").Text = "CABLE CATALOGO"
             CType(Campo(frm, "chkVec1"), CheckBox).Checked = True
@@ -101,16 +105,19 @@ Public Class CatalogoTests
             Enter(frm, "txtMn", "0")
             Enter(frm, "txtCto", "10")
             Enter(frm, "txtUnit", "25.5")
-            Assert.Equal(100D, Num(Escalar("BDPol", "SELECT PolCotIns_Pre FROM PolCotIns WHERE PolCotIns_Ins='960001'")))
-            Assert.Equal(80D, Num(Escalar("BDPol", "SELECT PolCotIns_Cto FROM PolCotIns WHERE PolCotIns_Ins='960001'")))
-            Assert.Equal(961D, Num(Escalar("BDPol", "SELECT PolCotIns_Gpo FROM PolCotIns WHERE PolCotIns_Ins='960001'")))
-            Assert.Equal("10000", Escalar("BDPol", "SELECT PolCotIns_Vec FROM PolCotIns WHERE PolCotIns_Ins='960002'"))
+            Assert.Equal("100.00|80.00|961|00000 25.50|10.00|962|10000", Guardados())
             ' Cambio: clic en el renglón de 960001 y nuevo precio.
             Renglon(frm, "grdIns", "davIns", "aIns", "960001", "Click")
             Assert.Equal("CAMARA CATALOGO", Caja(frm, "txtDes").Text)
             Enter(frm, "txtUnit", "120")
-            Assert.Equal(120D, Num(Escalar("BDPol", "SELECT PolCotIns_Pre FROM PolCotIns WHERE PolCotIns_Ins='960001'")))
-            Assert.Equal(1L, CLng(Escalar("BDPol", "SELECT COUNT(*) FROM PolCotIns WHERE PolCotIns_Ins='960001'")))
+            ' Con 960001 seleccionado se cancela y se teclea 960002: se cambia ese, con su grupo y marcas.
+            Boton(frm, 4)
+            Caja(frm, "txtIns").Text = "960002"
+            Enter(frm, "txtCto", "12")
+            Enter(frm, "txtUnit", "30")
+            Assert.Equal("120.00|80.00|961|00000 30.00|12.00|962|10000", Guardados())
+            Dim dav = CType(Campo(frm, "davIns"), DataView)
+            Assert.Equal(Guardados(), String.Join(" ", dav.Cast(Of DataRowView).Where(Function(r) r("aIns").ToString.StartsWith("96000")).OrderBy(Function(r) r("aIns")).Select(Function(r) Format(r("aPre"), "0.00") & "|" & Format(r("aCto"), "0.00") & "|" & r("aGpo").ToString & "|" & r("aVec").ToString)))
             ' Borrado: doble clic en el renglón de 960002.
             Renglon(frm, "grdIns", "davIns", "aIns", "960002", "DoubleClick")
             Assert.Equal(0L, CLng(Escalar("BDPol", "SELECT COUNT(*) FROM PolCotIns WHERE PolCotIns_Ins='960002'")))
@@ -119,6 +126,11 @@ Public Class CatalogoTests
             frm.Close()
         End Try
     End Sub
+
+    ''' <summary>Precio, costo, grupo y marcas grabados de 960001 y 960002.</summary>
+    Private Shared Function Guardados() As String
+        Return CStr(Escalar("BDPol", "SELECT GROUP_CONCAT(CONCAT(PolCotIns_Pre, '|', PolCotIns_Cto, '|', PolCotIns_Gpo, '|', PolCotIns_Vec) ORDER BY PolCotIns_Ins SEPARATOR ' ') FROM PolCotIns WHERE PolCotIns_Ins IN ('960001','960002')"))
+    End Function
 
     ''' <summary>
     ''' Impresión (reporte 37 con análisis de precios, 38 sin él) tras dar de alta un insumo nuevo: el

@@ -238,7 +238,17 @@ Public Class frmVen_AltaIns
                     strIns = "SELECT * FROM PolCotIns WHERE PolCotIns_Ins = " & PreparaStr(strCveIns)
                     Leer_CotIns()
                 Case True
-                    Leer_Ins()
+                    For Me.intI = 0 To davIns.Count - 1
+                        If davIns(intI)("aIns").ToString.Trim = strCveIns Then Exit For
+                    Next
+                    If intI < davIns.Count Then
+                        ' A code already in the grid loads its own row, as a click on it does.
+                        Leer_CotIns()
+                        grdIns.CurrentRowIndex = intI
+                        grdIns_Click(grdIns, e)
+                    Else
+                        Leer_Ins()
+                    End If
             End Select
             '--- Campos para captura
             Exhibe_Campos()
@@ -686,6 +696,8 @@ Public Class frmVen_AltaIns
                 vwFila("aTc") = decTc
                 vwFila("aMn") = decMn
                 vwFila.EndEdit()
+                ' The new row is the last of the view; Calcular_decPor below reads it.
+                intI = davIns.Count - 1
             Catch exa As Exception
                 MessageBox.Show(exa.Message.ToString)
             End Try
