@@ -72,9 +72,9 @@ Public Class CatalogoTests
         Return If(o Is Nothing OrElse IsDBNull(o), -1D, CDec(o))
     End Function
 
-    ''' <summary>Mensajes mostrados, sin el IndexOutOfRange de Mono al seleccionar el renglón 0 de una rejilla vacía.</summary>
+    ''' <summary>Mensajes mostrados.</summary>
     Private Shared Function Mensajes() As String
-        Return String.Join(" / ", Dialogos.Mensajes.Where(Function(m) m <> "Index was outside the bounds of the array."))
+        Return String.Join(" / ", Dialogos.Mensajes)
     End Function
 
     ''' <summary>

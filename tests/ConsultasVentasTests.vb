@@ -339,10 +339,14 @@ Public Class ConsultasVentasTests
                 Pulsa(frm, 2)
                 Assert.Equal("", Ctl(frm, "txtAno").Text)
                 Assert.Equal(intTodos, Vista(frm).Count)
-                ' Un filtro sin coincidencias deja la rejilla vacía, sin renglón actual que seleccionar.
+                ' Un filtro sin coincidencias deja la rejilla vacía, sin renglón actual; Exhibe todo trae sus renglones de vuelta.
                 Ctl(frm, "txtGpo").Text = "9Z"
                 Assert.Equal(0, Vista(frm).Count)
-                Assert.DoesNotContain("Index was outside the bounds of the array.", Dialogos.Mensajes)
+                Assert.Equal(-1, CType(Ctl(frm, "grdFol"), DataGrid).CurrentRowIndex)
+                Pulsa(frm, 2)
+                Assert.Equal(intTodos, Vista(frm).Count)
+                Assert.NotEqual(0, CType(Ctl(frm, "grdFol"), DataGrid).VisibleRowCount)
+                Assert.Empty(Dialogos.Mensajes)
             End Sub)
     End Sub
 

@@ -98,6 +98,30 @@ Public Class VentasTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub RegistrarVenta_BorraElUltimoRenglonYGrabaCadaRenglon()
+        Dialogos.CierraMensajes()
+        Dim strFol = Format(CInt(Escalar("BDPol", "SELECT OpeFol_FolVta FROM OpeFol WHERE OpeFol_Cve='0001'")) + 1, "00000000")
+        Dim frm = CapturaVenta()
+        Try
+            Caja(frm, "txtTipIns").Text = "1"
+            Caja(frm, "txtIns").Text = "97001"
+            Enter(frm, "txtUni", "400")
+            Dim grd = CType(Campo(frm, "grdIns"), DataGrid)
+            grd.CurrentRowIndex = 2
+            Llama(frm, "grdIns_Click", grd, EventArgs.Empty)
+            Llama(frm, "btnBorrar_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("1,000.00", Caja(frm, "lblLis").Text)
+            Boton(frm, 2)
+            Assert.Equal("197001 197002", Escalar("BDPol", "SELECT GROUP_CONCAT(PolIns_Ins ORDER BY PolIns_Ins SEPARATOR ' ') FROM PolIns WHERE PolIns_Fol='" & strFol & "'"))
+        Finally
+            frm.Close()
+            BorraVenta(strFol)
+            Ejecuta(BDO, "DELETE FROM OpeMpr WHERE OpeMpr_Cve IN (SELECT OpePre_Cve FROM OpePre WHERE OpePre_Fol='" & strFol & "'); DELETE FROM OpePre WHERE OpePre_Fol='" & strFol & "'")
+            Ejecuta("BDSeg", "DELETE FROM SegBitacora WHERE SegBitacora_Act LIKE 'Alta: Presupuesto %VENTAS  97001  Cliente Ventas Prueba'")
+        End Try
+    End Sub
+
     Const FOL As String = "97900001"
 
     ''' <summary>Crea la venta 97900001 del cliente de prueba, que las pantallas de pagos y facturado leen.</summary>
@@ -158,9 +182,7 @@ Public Class VentasTests
         Dialogos.Espera(300)
         Assert.Equal(1, Dialogos.FormasCerradas.Count)
         Assert.Equal(1L, CLng(Escalar("BDSeg", "SELECT COUNT(*) FROM SegBitacora WHERE SegBitacora_Act LIKE '" & strBitacora & "%'")))
-        ' Bajo Mono, CurrentRowIndex de una rejilla vacía vale 0 (en .NET -1) y su Select(0) lanza
-        ' IndexOutOfRange, que la pantalla muestra; es del marco, no del trabajo.
-        Assert.Equal("", String.Join(" / ", Dialogos.Mensajes.Where(Function(m) m <> "Index was outside the bounds of the array.")))
+        Assert.Equal("", String.Join(" / ", Dialogos.Mensajes))
         frm.Close()
         Ejecuta("BDSeg", "DELETE FROM SegBitacora WHERE SegBitacora_Act LIKE '" & strBitacora & "%'")
     End Sub

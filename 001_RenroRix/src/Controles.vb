@@ -8,16 +8,23 @@ Public Class DataGridTextBoxColumnNoActiveCell
     Protected Overloads Overrides Sub Edit(ByVal source As CurrencyManager, ByVal rowNum As Integer, ByVal bounds As Rectangle, ByVal [readOnly] As Boolean, ByVal displayText As String, ByVal cellIsVisible As Boolean)
     End Sub
 
-    ' Mono (the runtime here): when a row is added to a grid's view, its DataGrid fails while moving the
-    ' current cell and keeps its private mark setting_current_cell set, so it ignores every later
-    ' CurrentRowIndex and the forms' totals read row 0 again and again. The column clears that mark each
-    ' time the grid's list changes. On .NET the field does not exist and nothing is done.
-    Private Shared ReadOnly fldMarca As Reflection.FieldInfo = GetType(DataGrid).GetField("setting_current_cell", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-    Private Shared ReadOnly fldCelda As Reflection.FieldInfo = GetType(DataGrid).GetField("current_cell", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+    ' Mono (the runtime here) keeps its own table of a DataGrid's rows and its current cell, and lets them fall
+    ' out of step with the grid's list: a list that comes back from no rows has its current cell moved before
+    ' its rows are rebuilt, which fails and leaves the grid with no rows and a private mark
+    ' (setting_current_cell) that makes it ignore every later CurrentRowIndex; deleting the last row leaves the
+    ' current cell past the end. The column puts the rows and the cell in step before the grid moves its cell,
+    ' and clears the mark and brings the cell back inside the list after each change, so an empty list has no
+    ' current row (CurrentRowIndex -1, as on .NET). On .NET these private members do not exist and nothing is done.
+    Private Const Privados As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+    Private Shared ReadOnly fldMarca As Reflection.FieldInfo = GetType(DataGrid).GetField("setting_current_cell", Privados)
+    Private Shared ReadOnly fldCelda As Reflection.FieldInfo = GetType(DataGrid).GetField("current_cell", Privados)
+    Private Shared ReadOnly fldFilas As Reflection.FieldInfo = GetType(DataGrid).GetField("rows", Privados)
+    Private Shared ReadOnly mtdFilas As Reflection.MethodInfo = GetType(DataGrid).GetMethod("RecreateDataGridRows", Privados)
+    Private Shared ReadOnly mtdPosicion As Reflection.MethodInfo = GetType(DataGrid).GetMethod("OnListManagerPositionChanged", Privados)
 
     Protected Overrides Sub SetDataGridInColumn(ByVal value As DataGrid)
         MyBase.SetDataGridInColumn(value)
-        If fldMarca Is Nothing OrElse value Is Nothing Then Return
+        If fldMarca Is Nothing OrElse mtdPosicion Is Nothing OrElse value Is Nothing Then Return
         RemoveHandler value.DataSourceChanged, AddressOf Rejilla_DataSourceChanged
         AddHandler value.DataSourceChanged, AddressOf Rejilla_DataSourceChanged
         Rejilla_DataSourceChanged(value, EventArgs.Empty)
@@ -26,16 +33,31 @@ Public Class DataGridTextBoxColumnNoActiveCell
     Private Shared Sub Rejilla_DataSourceChanged(ByVal sender As Object, ByVal e As EventArgs)
         Dim grd = CType(sender, DataGrid)
         Dim lst = TryCast(grd.DataSource, ComponentModel.IBindingList)
-        If lst Is Nothing Then Return
+        If lst Is Nothing OrElse grd.BindingContext Is Nothing Then Return
         Dim hdl As ComponentModel.ListChangedEventHandler = Sub(o, a) SueltaRejilla(grd, lst)
         AddHandler lst.ListChanged, hdl
+        ' The column's handler goes ahead of the grid's own, which is added again after it.
+        Dim cm = CType(grd.BindingContext(grd.DataSource, grd.DataMember), CurrencyManager)
+        Dim hdlRejilla = CType([Delegate].CreateDelegate(GetType(EventHandler), grd, mtdPosicion), EventHandler)
+        RemoveHandler cm.PositionChanged, hdlRejilla
+        AddHandler cm.PositionChanged, Sub(o, a) PreparaRejilla(grd, cm.Count)
+        AddHandler cm.PositionChanged, hdlRejilla
         SueltaRejilla(grd, lst)
     End Sub
 
-    ' An empty list has no current row (CurrentRowIndex -1, as on .NET), so the forms select none.
+    ' Before the grid moves its cell: as many rows as the list, and a current cell that stands on one of them.
+    Private Shared Sub PreparaRejilla(ByVal grd As DataGrid, ByVal intCuenta As Integer)
+        If intCuenta = 0 Then Return
+        If CType(fldFilas.GetValue(grd), Array).Length < intCuenta Then mtdFilas.Invoke(grd, New Object() {True})
+        Dim celda = CType(fldCelda.GetValue(grd), DataGridCell)
+        If celda.RowNumber < 0 OrElse celda.RowNumber >= intCuenta Then fldCelda.SetValue(grd, New DataGridCell(0, celda.ColumnNumber))
+    End Sub
+
+    ' After each change: the mark cleared, and a current cell past the end (none, -1, on an empty list) moved to the last row.
     Private Shared Sub SueltaRejilla(ByVal grd As DataGrid, ByVal lst As ComponentModel.IBindingList)
         fldMarca.SetValue(grd, False)
-        If lst.Count = 0 Then fldCelda.SetValue(grd, New DataGridCell(-1, 0))
+        Dim celda = CType(fldCelda.GetValue(grd), DataGridCell)
+        If celda.RowNumber >= lst.Count Then fldCelda.SetValue(grd, New DataGridCell(lst.Count - 1, celda.ColumnNumber))
     End Sub
 End Class
 

@@ -72,10 +72,6 @@ Public Class frmVen_ConAgr
 
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
-        ' The grid is bound again after each filter, and the row count is checked rather than
-        ' CurrentRowIndex: Mono's DataGrid keeps index 0 on an empty view and keeps no rows after one.
-        grdAgr.DataSource = Nothing
-        grdAgr.DataSource = davAgr
         lblReg.Text = davAgr.Count.ToString
         If davAgr.Count > 0 Then
             grdAgr.CurrentRowIndex = 0

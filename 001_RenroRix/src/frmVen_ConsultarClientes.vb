@@ -72,10 +72,6 @@ Public Class frmVen_ConsultarClientes
 
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
-        ' The grid is bound again after each filter, and the row count is checked rather than
-        ' CurrentRowIndex: Mono's DataGrid keeps index 0 on an empty view and keeps no rows after one.
-        grdCli.DataSource = Nothing
-        grdCli.DataSource = davCli
         lblReg.Text = davCli.Count.ToString
         If davCli.Count > 0 Then
             grdCli.CurrentRowIndex = 0

@@ -72,10 +72,6 @@ Public Class frmVen_ConsultarGrupos
 
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
-        ' The grid is bound again after each filter, and the row count is checked rather than
-        ' CurrentRowIndex: Mono's DataGrid keeps index 0 on an empty view and keeps no rows after one.
-        grdGpo.DataSource = Nothing
-        grdGpo.DataSource = davGpo
         lblReg.Text = davGpo.Count.ToString
         If davGpo.Count > 0 Then
             grdGpo.CurrentRowIndex = 0

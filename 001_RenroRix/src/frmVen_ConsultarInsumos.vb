@@ -90,10 +90,6 @@ Public Class frmVen_ConsultarInsumos
 
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
-        ' The grid is bound again after each filter, and the row count is checked rather than
-        ' CurrentRowIndex: Mono's DataGrid keeps index 0 on an empty view and keeps no rows after one.
-        grdIns.DataSource = Nothing
-        grdIns.DataSource = davIns
         lblReg.Text = davIns.Count.ToString
         If davIns.Count > 0 Then
             grdIns.CurrentRowIndex = 0

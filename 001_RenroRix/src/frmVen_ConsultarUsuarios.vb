@@ -71,10 +71,6 @@ Public Class frmVen_ConsultarUsuarios
 
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
-        ' The grid is bound again after each filter, and the row count is checked rather than
-        ' CurrentRowIndex: Mono's DataGrid keeps index 0 on an empty view and keeps no rows after one.
-        grdUsu.DataSource = Nothing
-        grdUsu.DataSource = davUsu
         lblReg.Text = davUsu.Count.ToString
         If davUsu.Count > 0 Then
             grdUsu.CurrentRowIndex = 0
