@@ -64,10 +64,21 @@ Public Class VentasTests
         Return frm
     End Function
 
+    Private Shared Function FolioSiguiente() As String
+        Return Format(CInt(Escalar("BDPol", "SELECT OpeFol_FolVta FROM OpeFol WHERE OpeFol_Cve='0001'")) + 1, "00000000")
+    End Function
+
+    ''' <summary>Borra la venta que grabó la pantalla, con su presupuesto y su bitácora.</summary>
+    Private Shared Sub BorraVentaRegistrada(ByVal strFol As String)
+        BorraVenta(strFol)
+        Ejecuta(BDO, "DELETE FROM OpeMpr WHERE OpeMpr_Cve IN (SELECT OpePre_Cve FROM OpePre WHERE OpePre_Fol='" & strFol & "'); DELETE FROM OpePre WHERE OpePre_Fol='" & strFol & "'")
+        Ejecuta("BDSeg", "DELETE FROM SegBitacora WHERE SegBitacora_Act LIKE 'Alta: Presupuesto %VENTAS  97001  Cliente Ventas Prueba'")
+    End Sub
+
     <Fact>
     Public Sub RegistrarVenta_GrabaEImprime()
         Dialogos.CierraMensajes("frmVen_ImpReportes")
-        Dim strFol = Format(CInt(Escalar("BDPol", "SELECT OpeFol_FolVta FROM OpeFol WHERE OpeFol_Cve='0001'")) + 1, "00000000")
+        Dim strFol = FolioSiguiente()
         Dim frm = CapturaVenta()
         Try
             Assert.Equal("1,000.00", Caja(frm, "lblLis").Text)
@@ -92,16 +103,14 @@ Public Class VentasTests
             Assert.Equal({"frmVen_ImpReportes", "frmVen_ImpReportes", "frmVen_ImpReportes", "frmVen_ImpReportes"}, Dialogos.FormasCerradas.Select(Function(f) f.GetType.Name).ToArray)
         Finally
             frm.Close()
-            BorraVenta(strFol)
-            Ejecuta(BDO, "DELETE FROM OpeMpr WHERE OpeMpr_Cve IN (SELECT OpePre_Cve FROM OpePre WHERE OpePre_Fol='" & strFol & "'); DELETE FROM OpePre WHERE OpePre_Fol='" & strFol & "'")
-            Ejecuta("BDSeg", "DELETE FROM SegBitacora WHERE SegBitacora_Act LIKE 'Alta: Presupuesto %VENTAS  97001  Cliente Ventas Prueba'")
+            BorraVentaRegistrada(strFol)
         End Try
     End Sub
 
     <Fact>
     Public Sub RegistrarVenta_BorraElUltimoRenglonYGrabaCadaRenglon()
         Dialogos.CierraMensajes()
-        Dim strFol = Format(CInt(Escalar("BDPol", "SELECT OpeFol_FolVta FROM OpeFol WHERE OpeFol_Cve='0001'")) + 1, "00000000")
+        Dim strFol = FolioSiguiente()
         Dim frm = CapturaVenta()
         Try
             Caja(frm, "txtTipIns").Text = "1"
@@ -116,9 +125,7 @@ Public Class VentasTests
             Assert.Equal("197001 197002", Escalar("BDPol", "SELECT GROUP_CONCAT(PolIns_Ins ORDER BY PolIns_Ins SEPARATOR ' ') FROM PolIns WHERE PolIns_Fol='" & strFol & "'"))
         Finally
             frm.Close()
-            BorraVenta(strFol)
-            Ejecuta(BDO, "DELETE FROM OpeMpr WHERE OpeMpr_Cve IN (SELECT OpePre_Cve FROM OpePre WHERE OpePre_Fol='" & strFol & "'); DELETE FROM OpePre WHERE OpePre_Fol='" & strFol & "'")
-            Ejecuta("BDSeg", "DELETE FROM SegBitacora WHERE SegBitacora_Act LIKE 'Alta: Presupuesto %VENTAS  97001  Cliente Ventas Prueba'")
+            BorraVentaRegistrada(strFol)
         End Try
     End Sub
 
@@ -308,7 +315,7 @@ Public Class VentasTests
     End Sub
 
     <Fact>
-    Public Sub Facturado_CambiarNumeroDeFactura()
+    Public Sub Facturado_CambiarNumeroYRepetidaTrasCancelar()
         CreaVenta()
         Ejecuta("BDPol", "INSERT INTO PolFdo VALUES ('00097901','" & FOL & "','2026-03-02',1000,1,'Factura 1')")
         Dialogos.CierraMensajes()
@@ -320,28 +327,14 @@ Public Class VentasTests
             Caja(frm, "txtFac").Text = "00097909"
             Llama(frm, "btnGrabar_Click", Nothing, EventArgs.Empty)
             Assert.Equal("00097909", Escalar("BDPol", "SELECT PolFdo_Fac FROM PolFdo WHERE PolFdo_Fol='" & FOL & "'"))
-        Finally
-            frm.Close()
-            BorraVenta(FOL)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub Facturado_FacturaDeOtroFolioSeRechazaTrasCancelar()
-        CreaVenta()
-        Ejecuta("BDPol", "INSERT INTO PolFdo VALUES ('00097901','" & FOL & "','2026-03-02',1000,1,'Factura 1')")
-        Dialogos.CierraMensajes()
-        Dim frm As New frmVen_AltaFacturado
-        Try
-            frm.Show() : Application.DoEvents()
-            Caja(frm, "txtFol").Text = FOL
+            ' Tras Cancelar, la factura que se había elegido ya no es "la que se edita": se rechaza repetida.
             ClicRenglon(frm, 0)
             Boton(frm, 2)
             Caja(frm, "txtFol").Text = FOL
-            Enter(frm, "txtFac", "00097901") : Enter(frm, "txtImp", "500")
+            Enter(frm, "txtFac", "00097909") : Enter(frm, "txtImp", "500")
             Enter(frm, "txtTca", "1") : Enter(frm, "txtDes", "Factura repetida")
-            Assert.Contains(Dialogos.Mensajes, Function(m) m.StartsWith("Esta factura 00097901, ya está asignada a:"))
-            Assert.Equal(1L, CLng(Escalar("BDPol", "SELECT COUNT(*) FROM PolFdo WHERE PolFdo_Fac='00097901'")))
+            Assert.Contains(Dialogos.Mensajes, Function(m) m.StartsWith("Esta factura 00097909, ya está asignada a:"))
+            Assert.Equal(1L, CLng(Escalar("BDPol", "SELECT COUNT(*) FROM PolFdo WHERE PolFdo_Fac='00097909'")))
         Finally
             frm.Close()
             BorraVenta(FOL)
