@@ -53,9 +53,11 @@ Public Class DataGridTextBoxColumnNoActiveCell
         If celda.RowNumber < 0 OrElse celda.RowNumber >= intCuenta Then fldCelda.SetValue(grd, New DataGridCell(0, celda.ColumnNumber))
     End Sub
 
-    ' After each change: the mark cleared, and a current cell past the end (none, -1, on an empty list) moved to the last row.
+    ' After each change: the mark cleared, a current cell past the end (none, -1, on an empty list) moved to the last row,
+    ' and the grid drawn again, since its rows may have been made before the values of a new row were set.
     Private Shared Sub SueltaRejilla(ByVal grd As DataGrid, ByVal lst As ComponentModel.IBindingList)
         fldMarca.SetValue(grd, False)
+        grd.Invalidate()
         Dim celda = CType(fldCelda.GetValue(grd), DataGridCell)
         If celda.RowNumber >= lst.Count Then fldCelda.SetValue(grd, New DataGridCell(lst.Count - 1, celda.ColumnNumber))
     End Sub
