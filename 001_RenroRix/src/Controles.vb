@@ -30,18 +30,25 @@ Public Class DataGridTextBoxColumnNoActiveCell
         Rejilla_DataSourceChanged(value, EventArgs.Empty)
     End Sub
 
+    ' The list each grid's handlers were added for: a grid bound again to the same list keeps them.
+    Private Shared ReadOnly Enlazadas As New Runtime.CompilerServices.ConditionalWeakTable(Of DataGrid, Object)
+
     Private Shared Sub Rejilla_DataSourceChanged(ByVal sender As Object, ByVal e As EventArgs)
         Dim grd = CType(sender, DataGrid)
         Dim lst = TryCast(grd.DataSource, ComponentModel.IBindingList)
         If lst Is Nothing OrElse grd.BindingContext Is Nothing Then Return
-        Dim hdl As ComponentModel.ListChangedEventHandler = Sub(o, a) SueltaRejilla(grd, lst)
-        AddHandler lst.ListChanged, hdl
-        ' The column's handler goes ahead of the grid's own, which is added again after it.
-        Dim cm = CType(grd.BindingContext(grd.DataSource, grd.DataMember), CurrencyManager)
-        Dim hdlRejilla = CType([Delegate].CreateDelegate(GetType(EventHandler), grd, mtdPosicion), EventHandler)
-        RemoveHandler cm.PositionChanged, hdlRejilla
-        AddHandler cm.PositionChanged, Sub(o, a) PreparaRejilla(grd, cm.Count)
-        AddHandler cm.PositionChanged, hdlRejilla
+        Dim objAnt As Object = Nothing
+        If Not (Enlazadas.TryGetValue(grd, objAnt) AndAlso objAnt Is lst) Then
+            Enlazadas.Remove(grd)
+            Enlazadas.Add(grd, lst)
+            AddHandler lst.ListChanged, Sub(o, a) If grd.DataSource Is lst Then SueltaRejilla(grd, lst)
+            ' The column's handler goes ahead of the grid's own, which is added again after it.
+            Dim cm = CType(grd.BindingContext(grd.DataSource, grd.DataMember), CurrencyManager)
+            Dim hdlRejilla = CType([Delegate].CreateDelegate(GetType(EventHandler), grd, mtdPosicion), EventHandler)
+            RemoveHandler cm.PositionChanged, hdlRejilla
+            AddHandler cm.PositionChanged, Sub(o, a) If grd.DataSource Is lst Then PreparaRejilla(grd, cm.Count)
+            AddHandler cm.PositionChanged, hdlRejilla
+        End If
         SueltaRejilla(grd, lst)
     End Sub
 
