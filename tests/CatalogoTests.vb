@@ -29,23 +29,6 @@ Public Class CatalogoTests
         Ejecuta("BDPol", "INSERT INTO PolCotIns VALUES ('960001','CAMARA CATALOGO',100,NULL,961,0,80,'2026-01-05',1,'00000',1,0), ('960002','CABLE CATALOGO',25.5,NULL,961,0,10,'2026-01-05',0,'00000',1,0)")
     End Sub
 
-    Private Shared Function Caja(ByVal frm As Object, ByVal strNombre As String) As Control
-        Return CType(Campo(frm, strNombre), Control)
-    End Function
-
-    ''' <summary>Pulsa Enter en una caja: pone el texto y llama a su manejador KeyDown.</summary>
-    Private Shared Sub Enter(ByVal frm As Object, ByVal strCaja As String, ByVal strTexto As String)
-        Caja(frm, strCaja).Text = strTexto
-        Llama(frm, strCaja & "_KeyDown", Caja(frm, strCaja), New KeyEventArgs(Keys.Enter))
-        Application.DoEvents()
-    End Sub
-
-    Private Shared Sub Boton(ByVal frm As Object, ByVal intBoton As Integer)
-        Dim tba = CType(Campo(frm, "tbaPrincipal"), ToolBar)
-        Llama(frm, "tbaPrincipal_ButtonClick", tba, New ToolBarButtonClickEventArgs(tba.Buttons(intBoton)))
-        Application.DoEvents()
-    End Sub
-
     Private Shared Function Aviso(ByVal frm As Object, ByVal strCaja As String) As String
         Return CType(Campo(frm, "ErrorProv"), ErrorProvider).GetError(Caja(frm, strCaja))
     End Function
@@ -67,10 +50,6 @@ Public Class CatalogoTests
         Llama(frm, strRejilla & "_" & strEvento, grd, EventArgs.Empty)
         Application.DoEvents()
     End Sub
-
-    Private Shared Function Num(ByVal o As Object) As Decimal
-        Return If(o Is Nothing OrElse IsDBNull(o), -1D, CDec(o))
-    End Function
 
     ''' <summary>Mensajes mostrados.</summary>
     Private Shared Function Mensajes() As String

@@ -55,4 +55,28 @@ Public Module Comun
             Return New SqlCommand(strSql, cnn).ExecuteScalar()
         End Using
     End Function
+
+    ''' <summary>Un control de una forma por su nombre.</summary>
+    Public Function Caja(ByVal frm As Object, ByVal strNombre As String) As Control
+        Return CType(Campo(frm, strNombre), Control)
+    End Function
+
+    ''' <summary>Pulsa Enter en una caja: pone el texto y llama a su manejador KeyDown.</summary>
+    Public Sub Enter(ByVal frm As Object, ByVal strCaja As String, ByVal strTexto As String)
+        Caja(frm, strCaja).Text = strTexto
+        Llama(frm, strCaja & "_KeyDown", Caja(frm, strCaja), New KeyEventArgs(Keys.Enter))
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Pulsa el botón intBoton (su lugar en tbaPrincipal.Buttons) de la barra de la forma.</summary>
+    Public Sub Boton(ByVal frm As Object, ByVal intBoton As Integer)
+        Dim tba = CType(Campo(frm, "tbaPrincipal"), ToolBar)
+        Llama(frm, "tbaPrincipal_ButtonClick", tba, New ToolBarButtonClickEventArgs(tba.Buttons(intBoton)))
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Un importe leído de la base; -1 si no hay valor.</summary>
+    Public Function Num(ByVal o As Object) As Decimal
+        Return If(o Is Nothing OrElse IsDBNull(o), -1D, CDec(o))
+    End Function
 End Module

@@ -47,12 +47,6 @@ Public Class MenuPantallasTests
                                      End Function).ToList()
     End Function
 
-    Private Shared Sub Boton(ByVal frm As Form, ByVal intIndice As Integer)
-        Dim tba As ToolBar = frm.Controls.Find("tbaPrincipal", True)(0)
-        frm.GetType.GetMethod("tbaPrincipal_ButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm,
-            {tba, New ToolBarButtonClickEventArgs(tba.Buttons(intIndice))})
-    End Sub
-
     Private Shared Function Vista(ByVal frm As Form, ByVal strGrid As String) As DataView
         Return CType(frm.Controls.Find(strGrid, True)(0), DataGrid).DataSource
     End Function

@@ -20,28 +20,6 @@ Public Class VentasTests
         Ejecuta(BDO, "DELETE FROM OpeCli WHERE OpeCli_Cve='97001'; DELETE FROM OpeIns WHERE OpeIns_Cve IN ('197001','197002'); DELETE FROM OpeZon WHERE OpeZon_Cve='970'")
     End Sub
 
-    ''' <summary>Llama a un miembro (privado o no) de la forma.</summary>
-
-    Private Shared Function Caja(ByVal frm As Object, ByVal strNombre As String) As Control
-        Return CType(Campo(frm, strNombre), Control)
-    End Function
-
-    ''' <summary>Pulsa Enter en una caja: pone el texto y llama a su manejador KeyDown.</summary>
-    Private Shared Sub Enter(ByVal frm As Object, ByVal strCaja As String, ByVal strTexto As String)
-        Caja(frm, strCaja).Text = strTexto
-        Llama(frm, strCaja & "_KeyDown", Caja(frm, strCaja), New KeyEventArgs(Keys.Enter))
-        Application.DoEvents()
-    End Sub
-
-    Private Shared Sub Boton(ByVal frm As Object, ByVal intBoton As Integer)
-        Dim tba = CType(Campo(frm, "tbaPrincipal"), ToolBar)
-        Llama(frm, "tbaPrincipal_ButtonClick", tba, New ToolBarButtonClickEventArgs(tba.Buttons(intBoton)))
-    End Sub
-
-    Private Shared Function Num(ByVal o As Object) As Decimal
-        Return If(o Is Nothing OrElse IsDBNull(o), -1D, CDec(o))
-    End Function
-
     ''' <summary>Captura una venta de 1,000.00 en dos renglones (400 + 2 × 300) con su calendario.</summary>
     Private Shared Function CapturaVenta() As cmnuCli2
         Dim frm As New cmnuCli2
