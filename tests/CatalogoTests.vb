@@ -67,6 +67,9 @@ Public Class CatalogoTests
         Dim frm As New frmVen_AltaIns
         frm.Show() : Application.DoEvents()
         Try
+            ' La rejilla ordenada por Descripción, como al pulsar su encabezado: un alta nueva no queda al final de la vista.
+            Dim dav = CType(Campo(frm, "davIns"), DataView)
+            dav.Sort = "aDes"
             Enter(frm, "txtIns", "96000")
             Assert.Equal("Debe ser de 6 dígitos", Aviso(frm, "txtIns"))
             Renglon(frm, "grdGpo", "davGpo", "aCve", "961", "Click")
@@ -95,7 +98,6 @@ Public Class CatalogoTests
             Enter(frm, "txtCto", "12")
             Enter(frm, "txtUnit", "30")
             Assert.Equal("120.00|80.00|961|00000 30.00|12.00|962|10000", Guardados())
-            Dim dav = CType(Campo(frm, "davIns"), DataView)
             Assert.Equal(Guardados(), String.Join(" ", dav.Cast(Of DataRowView).Where(Function(r) r("aIns").ToString.StartsWith("96000")).OrderBy(Function(r) r("aIns")).Select(Function(r) Format(r("aPre"), "0.00") & "|" & Format(r("aCto"), "0.00") & "|" & r("aGpo").ToString & "|" & r("aVec").ToString)))
             ' Borrado: doble clic en el renglón de 960002.
             Renglon(frm, "grdIns", "davIns", "aIns", "960002", "DoubleClick")

@@ -696,8 +696,10 @@ Public Class frmVen_AltaIns
                 vwFila("aTc") = decTc
                 vwFila("aMn") = decMn
                 vwFila.EndEdit()
-                ' The new row is the last of the view; Calcular_decPor below reads it.
-                intI = davIns.Count - 1
+                ' Calcular_decPor below reads the new row, wherever the view's sort has put it.
+                For Me.intI = 0 To davIns.Count - 1
+                    If davIns(intI).Row Is vwFila.Row Then Exit For
+                Next
             Catch exa As Exception
                 MessageBox.Show(exa.Message.ToString)
             End Try
