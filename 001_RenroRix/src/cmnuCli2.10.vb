@@ -200,8 +200,8 @@ Partial Public Class cmnuCli2
         For intI = 0 To davVta.Count - 1
             grdVta.CurrentRowIndex = intI
 
-            strFolio = davVta.Item(grdVta.CurrentRowIndex)("aFol")
-            strCli = davVta.Item(grdVta.CurrentRowIndex)("aCli")
+            strFolio = Convert.ToString(davVta.Item(grdVta.CurrentRowIndex)("aFol"))
+            strCli = Convert.ToString(davVta.Item(grdVta.CurrentRowIndex)("aCli"))
 
             ' Each row has its own Try, so a failed row is skipped and the loop goes on.
             Try
@@ -293,6 +293,7 @@ Partial Public Class cmnuCli2
 
         Dim _frmVenCon As New frmVen_ConFolios
         _frmVenCon.ShowDialog()
+        _frmVenCon.Dispose()
 
         Cursor.Current = Cursors.Default
 
@@ -396,7 +397,7 @@ Partial Public Class cmnuCli2
         Else
             Beep()
             ' Shown when the folio has no lines at the chosen rate.
-            MessageBox.Show("No hay insumos con iva " & cmbIva.SelectedItem.ToString, "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show("No hay insumos con iva " & Convert.ToString(cmbIva.SelectedItem), "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
 
     End Sub
