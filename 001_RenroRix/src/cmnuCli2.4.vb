@@ -66,7 +66,14 @@ Partial Public Class cmnuCli2
                 Try
                     Proceso_grabar()
                 Catch ex As Exception
+                    Cursor.Current = Cursors.Default
+                    MessageBox.Show(ex.Message)
+                    Exit Sub
                 End Try
+                If bolVtaGrabada = False Then
+                    Cursor.Current = Cursors.Default
+                    Exit Sub
+                End If
 
                 Proceso_cancelar()
                 Cursor.Current = Cursors.Default
@@ -87,7 +94,14 @@ Partial Public Class cmnuCli2
                 Try
                     Proceso_grabar()
                 Catch ex As Exception
+                    Cursor.Current = Cursors.Default
+                    MessageBox.Show(ex.Message)
+                    Exit Sub
                 End Try
+                If bolVtaGrabada = False Then
+                    Cursor.Current = Cursors.Default
+                    Exit Sub
+                End If
 
                 Imprimir_Venta()
                 Proceso_cancelar()
@@ -98,6 +112,7 @@ Partial Public Class cmnuCli2
                 Cursor.Current = Cursors.WaitCursor
                 Dim frmVen_ModifVenta As New frmVen_ModifVenta()
                 frmVen_ModifVenta.ShowDialog()
+                frmVen_ModifVenta.Dispose()
                 Cursor.Current = Cursors.Default
         End Select
 
@@ -683,15 +698,15 @@ Partial Public Class cmnuCli2
             txtImpMes.Text = Format(decImpMes, "#,##0.00")
             ' The typed monthly payment drives the interest rate here, the reverse of the other
             ' handlers. Total repaid is months × payment + down payment; interest is that minus
-            ' decTot, and the rate is interest over the financed part (decTot − decAnt). Example:
-            ' decTot 10,000, decAnt 2,000, 12 months of 800 give decTem 11,600, decInt 1,600 and
-            ' decPint 1,600 / 8,000 × 100 = 20.
+            ' decTot, and the annual rate is interest over the financed part (decTot − decAnt) over
+            ' the months. Example: decTot 10,000, decAnt 2,000, 12 months of 800 give decTem
+            ' 11,600, decInt 1,600 and decPint 1,600 / 8,000 × 100 × 12 / 12 = 20.
             decTem = decMes * decImpMes + decAnt
             decInt = decTem - decTot
-            ' If payments plus down payment do not exceed the total, the rate is set to 0 rather
-            ' than going negative.
-            If decInt > 0 Then
-                decPint = (decInt / (decTot - decAnt)) * 100
+            ' If payments plus down payment do not exceed the total, or nothing is financed, the
+            ' rate is set to 0 rather than going negative.
+            If decInt > 0 AndAlso decTot <> decAnt AndAlso decMes > 0 Then
+                decPint = (decInt / (decTot - decAnt)) * 100 * 12 / decMes
             Else
                 decPint = 0
             End If
