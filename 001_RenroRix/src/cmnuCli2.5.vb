@@ -12,16 +12,18 @@ Partial Public Class cmnuCli2
             End Try
             txtInt.Text = Format(decInt, "#,##0.00")
 
-            ' Interest is taken as a percentage of the balance after the down payment. For
-            ' example, total 10,000, down payment 2,000 and interest 800 give 800 / 8,000 × 100 =
-            ' 10%. With no positive balance the percentage is 0, which avoids dividing by zero.
+            ' Interest gives the annual rate on the balance after the down payment over the months.
+            ' For example, total 10,000, down payment 2,000 and interest 800 over 12 months give
+            ' 800 / 8,000 × 100 × 12 / 12 = 10%. With no positive balance or no months the rate is
+            ' 0, which avoids dividing by zero.
             decTem = decTot - decAnt
 
-            If decTem > 0 Then
-                decPint = (decInt / decTem) * 100
+            If decTem > 0 AndAlso decMes > 0 Then
+                decPint = (decInt / decTem) * 100 * 12 / decMes
             Else
                 decPint = 0
             End If
+            txtPint.Text = Format(decPint, "#,##0.00")
             ' The dependent totals are recomputed in the same order as in the VAT handlers, after
             ' the rate is assigned.
             Asignar_decPiva()
@@ -381,8 +383,16 @@ Partial Public Class cmnuCli2
             ' The line is taken from the editors as they stand, added to the grid, and the totals
             ' are recomputed before the editors are cleared.
             datFec = dtpFecP.Value.Date
-            decCar = txtCarP.Text
-            decAbo = txtAboP.Text
+            Try
+                decCar = txtCarP.Text
+            Catch eLeer As Exception
+                decCar = 0
+            End Try
+            Try
+                decAbo = txtAboP.Text
+            Catch eLeer As Exception
+                decAbo = 0
+            End Try
             strDesc = txtDesP.Text.Trim
             Registra_EnGridCdx()
             Calcula_TotalCdx()
@@ -522,7 +532,7 @@ Partial Public Class cmnuCli2
                 modDataView = davFol2
                 frmImp.ShowDialog()
             Catch eImp As Exception
-
+                MessageBox.Show(eImp.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
 
@@ -534,7 +544,7 @@ Partial Public Class cmnuCli2
                 modDataView = davFol2
                 frmImp.ShowDialog()
             Catch eImp As Exception
-
+                MessageBox.Show(eImp.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
 
@@ -552,7 +562,7 @@ Partial Public Class cmnuCli2
                 modDataView = davFol2
                 frmImp.ShowDialog()
             Catch eImp As Exception
-
+                MessageBox.Show(eImp.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
 
@@ -564,7 +574,7 @@ Partial Public Class cmnuCli2
                 modDataView = davFol2
                 frmImp.ShowDialog()
             Catch eImp As Exception
-
+                MessageBox.Show(eImp.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
 
@@ -589,10 +599,11 @@ Partial Public Class cmnuCli2
 
         Catch eCargar As Exception
             MessageBox.Show(eCargar.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            davFol2 = New DataView(New DataTable("tabFol2"))
         Finally
             ' Disposing the DataSet does not empty its tables, so davFol2 and Carga_Vista can
             ' still read the loaded rows afterwards. If Open or Fill fails, the error is shown and
-            ' davFol2 keeps the previous view.
+            ' davFol2 is left as an empty view.
             dapFol2.Dispose()
             dasFol2.Dispose()
             cnnBDFol2.Close()
