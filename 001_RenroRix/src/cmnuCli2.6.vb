@@ -26,9 +26,16 @@ Partial Public Class cmnuCli2
     Private Sub btnGrabar2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGrabar2.Click
         'Asigna valores de la interfaz variables de decisión
         datFec = dtpFecP.Value.Date
-        ' CDec has no fallback here. Empty or non-numeric charge or credit text throws.
-        decCar = CDec(txtCarP.Text)
-        decAbo = CDec(txtAboP.Text)
+        Try
+            decCar = CDec(txtCarP.Text)
+        Catch eLeer As Exception
+            decCar = 0
+        End Try
+        Try
+            decAbo = CDec(txtAboP.Text)
+        Catch eLeer As Exception
+            decAbo = 0
+        End Try
         strDesc = txtDesP.Text.Trim
         'REGISTRA RENGLON COXC EN GRID
         'VERIFICA SI ES RENGLON NUEVO O MODIFICADO
@@ -123,6 +130,7 @@ Partial Public Class cmnuCli2
         'Inicializa valor de bola de borrar
         mBor = 0
         frmConFol.ShowDialog()
+        frmConFol.Dispose()
         Cursor.Current = Cursors.Default
     End Sub
     Private Sub cmsConAgr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsConAgr.Click
@@ -283,9 +291,9 @@ Partial Public Class cmnuCli2
             'Cuando hay error
             MessageBox.Show(eEnviar.Message.ToString)
         Finally
-            cmdCdx.Dispose()
+            If cmdCdx IsNot Nothing Then cmdCdx.Dispose()
             dapCdx.Dispose()
-            darCdx.Close()
+            If darCdx IsNot Nothing Then darCdx.Close()
             cnnBDCdx.Close()
             cnnBDCdx.Dispose()
         End Try
@@ -353,7 +361,7 @@ Partial Public Class cmnuCli2
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If darIns IsNot Nothing Then darIns.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -447,6 +455,7 @@ Partial Public Class cmnuCli2
         Asignar_decPcms()
         Asignar_decPdsc()
         Calcular_decDsc()
+        Asignar_decPiva()
         Calcular_decTot()
         Calcular_decPcms()
         Asignar_decPant()
@@ -710,7 +719,7 @@ Partial Public Class cmnuCli2
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
             cnnBDOpeCli.Close()
             cnnBDOpeCli.Dispose()
         End Try
