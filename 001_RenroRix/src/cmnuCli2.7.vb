@@ -24,9 +24,9 @@ Partial Public Class cmnuCli2
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCli.Dispose()
+            If cmdCli IsNot Nothing Then cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
             cnnBDOpeCli.Close()
             cnnBDOpeCli.Dispose()
         End Try
@@ -35,6 +35,8 @@ Partial Public Class cmnuCli2
     Private Sub Leer_Ciudad()
         Try
             lblCiu.Text = ""
+            lblNomCiu.Text = ""
+            strEdo = ""
 
             cnnBDOpeCiu.ConnectionString = modstrcnnBDOpe
             cnnBDOpeCiu.Open()
@@ -60,7 +62,7 @@ Partial Public Class cmnuCli2
         Finally
             cmdCiu.Dispose()
             dapCiu.Dispose()
-            darCiu.Close()
+            If darCiu IsNot Nothing Then darCiu.Close()
             cnnBDOpeCiu.Close()
             cnnBDOpeCiu.Dispose()
         End Try
@@ -88,7 +90,7 @@ Partial Public Class cmnuCli2
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -142,7 +144,7 @@ Partial Public Class cmnuCli2
         Finally
             cmdAse.Dispose()
             dapAse.Dispose()
-            darAse.Close()
+            If darAse IsNot Nothing Then darAse.Close()
             cnnBDPolAse.Close()
             cnnBDPolAse.Dispose()
         End Try
@@ -173,7 +175,7 @@ Partial Public Class cmnuCli2
         Finally
             cmdDes.Dispose()
             dapDes.Dispose()
-            darDes.Close()
+            If darDes IsNot Nothing Then darDes.Close()
             cnnBDPolDes.Close()
             cnnBDPolDes.Dispose()
         End Try
@@ -324,9 +326,9 @@ Partial Public Class cmnuCli2
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdPrm.Dispose()
+            If cmdPrm IsNot Nothing Then cmdPrm.Dispose()
             dapPrm.Dispose()
-            darPrm.Close()
+            If darPrm IsNot Nothing Then darPrm.Close()
             cnnBDPol.Close()
             cnnBDPol.Dispose()
         End Try
@@ -426,7 +428,7 @@ Partial Public Class cmnuCli2
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
         End Try
@@ -465,7 +467,7 @@ Partial Public Class cmnuCli2
         Finally
             cmdZon.Dispose()
             dapZon.Dispose()
-            darZon.Close()
+            If darZon IsNot Nothing Then darZon.Close()
             cnnBDOpeZon.Close()
             cnnBDOpeZon.Dispose()
         End Try
@@ -498,6 +500,7 @@ Partial Public Class cmnuCli2
     End Sub
 
     Private Sub Proceso_grabar()
+        bolVtaGrabada = False
         If Not ValidaCampos() Then Exit Sub
         Leer_Folio()
         strFolio = (intFolio + 1).ToString.Trim
@@ -524,6 +527,7 @@ Partial Public Class cmnuCli2
             strFolioPre = ""
         End If
         Grabar_Vta()
+        If Not bolVtaGrabada Then Exit Sub
         If chkIns.Checked Then Grabar_Ins()
         If chkCxc.Checked Then Grabar_Cdx()
         If chkPre.Checked Then Grabar_Pre()
