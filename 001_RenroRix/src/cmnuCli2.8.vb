@@ -4,6 +4,8 @@ Imports System.Management
 Partial Public Class cmnuCli2
     Inherits System.Windows.Forms.Form
 
+    Private bolVtaGrabada As Boolean
+
     Private Sub Grabar_Vta()
         strFechaG = Format(CDate(dtpFec.Text), "yyyyMMdd").ToString
         strfechaG2 = Format(CDate(dtpFecAnt.Text), "yyyyMMdd").ToString
@@ -72,6 +74,7 @@ Partial Public Class cmnuCli2
 
             strDatos = strCdx
             Actualiza_datos()
+            bolVtaGrabada = bolActualizaOk
             Beep()
         Catch err As Exception
             MessageBox.Show(err.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -152,11 +155,13 @@ Partial Public Class cmnuCli2
             strDatos = strCompras
 
             Actualiza_datosOpe()
+            If Not bolActualizaOk Then Exit Sub
             strTipo = "A"
             strActividad = "Alta: Presupuesto " & Me.strFolioPre.Trim + ", " + Me.dtpFec.Value.ToShortDateString + ", VENTAS  " + Me.txtCli.Text.Trim + "  " + Me.lblCli.Text.Trim
             Registra_seguridad()
         Catch ex As Exception
             MessageBox.Show("Error al grabar cliente: " & CStr(Err.Number) & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         Finally
             dapCompras.Dispose()
 
@@ -357,14 +362,14 @@ Partial Public Class cmnuCli2
             cnnBDIns.Open()
 
             Dim strfechaGIns As String = Format(CDate(dtpFec.Text), "yyyyMMdd").ToString
-            Dim cmdIns As New SqlClient.SqlCommand("Insert PolIns (PolIns_Fol,PolIns_Ins,PolIns_Des,PolIns_Uni,PolIns_Can,PolIns_Imp) values (@aFol,@aIns,@aDes,@aUni,@aCan,@aImp,@aSer")
+            Dim cmdIns As New SqlClient.SqlCommand("Insert PolIns (PolIns_Fol,PolIns_Ins,PolIns_Des,PolIns_Uni,PolIns_Can,PolIns_Imp,PolIns_Ser) values (@aFol,@aIns,@aDes,@aUni,@aCan,@aImp,@aSer)")
             cmdIns.Parameters.AddWithValue("@aFol", txtFol.Text)
             cmdIns.Parameters.Add("@aIns", SqlDbType.Char, 6, "aIns")
             cmdIns.Parameters.Add("@aDes", SqlDbType.Char, 80, "aDes")
             cmdIns.Parameters.Add("@aUni", SqlDbType.Char, 8, "aUni")
             cmdIns.Parameters.Add("@aCan", SqlDbType.Decimal, 9, "aCan")
             cmdIns.Parameters.Add("@aImp", SqlDbType.Decimal, 9, "aImp")
-            cmdIns.Parameters.Add("@aSer", SqlDbType.Text, CInt(Text), "aSer")
+            cmdIns.Parameters.Add("@aSer", SqlDbType.Text).SourceColumn = "aSer"
 
             cmdIns.Connection = cnnBDIns
 
