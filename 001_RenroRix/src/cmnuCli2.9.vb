@@ -3,6 +3,8 @@ Imports System.Data.SqlClient
 Partial Public Class cmnuCli2
     Inherits System.Windows.Forms.Form
 
+    Private bolActualizaOk As Boolean
+
     Private Sub Grabar_Cdx()
         cnnBDPol.ConnectionString = modstrcnnBDPol
         cnnBDPol.Open()
@@ -36,11 +38,11 @@ Partial Public Class cmnuCli2
                 strDes = ""
             End Try
             'Calcula importes
-            decCarPes = decCar * decTca
-            decAboPes = 0
             If decTca = 0 Then
                 decTca = 1
             End If
+            decCarPes = decCar * decTca
+            decAboPes = 0
             strCdx = "INSERT INTO PolCdx VALUES (" & PreparaStr(txtFol.Text) & "," & PreparaStr(strFechaG) & "," & PreparaStr(decCar) & "," _
             & PreparaStr(decAbo) & "," & PreparaStr(strDes) & "," _
             & PreparaStr("0") & "," & PreparaStr(decTca) & "," _
@@ -156,9 +158,9 @@ Partial Public Class cmnuCli2
             MessageBox.Show(ex.Message.ToString())
             Exit Sub
         Finally
-            cmdFolio.Dispose()
+            If cmdFolio IsNot Nothing Then cmdFolio.Dispose()
             dapFolio.Dispose()
-            darFolio.Close()
+            If darFolio IsNot Nothing Then darFolio.Close()
             cnnBDFolio.Close()
             cnnBDFolio.Dispose()
         End Try
@@ -213,6 +215,7 @@ Partial Public Class cmnuCli2
                 dapHoj.DeleteCommand = New SqlCommand(strHoj, cnnBDPol)
                 strDatos = strHoj
                 Actualiza_datos()
+                If Not bolActualizaOk Then Exit Sub
                 strTipo = "B" : If Len(strActividad) > 200 Then
                     strActividad = Mid(strActividad, 1, 200)
                 End If
@@ -228,11 +231,13 @@ Partial Public Class cmnuCli2
     End Sub
 
     Private Sub Actualiza_datos()
+        bolActualizaOk = False
         Try
             cnnBDPol.ConnectionString = modstrcnnBDPol
             cnnBDPol.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDPol)
             cmdDatos.ExecuteNonQuery()
+            bolActualizaOk = True
         Catch Ex As Exception
             MessageBox.Show(Ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
@@ -244,11 +249,13 @@ Partial Public Class cmnuCli2
     End Sub
 
     Private Sub Actualiza_datosOpe()
+        bolActualizaOk = False
         Try
             cnnBDPol.ConnectionString = modstrcnnBDOpe
             cnnBDPol.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDPol)
             cmdDatos.ExecuteNonQuery()
+            bolActualizaOk = True
         Catch Ex As Exception
             MessageBox.Show(Ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
@@ -519,6 +526,10 @@ Partial Public Class cmnuCli2
                 End Try
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString)
+            Finally
+                If eMailMsg IsNot Nothing Then eMailMsg.Dispose()
+                If objSMTPMail IsNot Nothing Then objSMTPMail.Dispose()
+                varFilePdf.Dispose()
             End Try
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
