@@ -378,11 +378,12 @@ Public Class frmVen_AltComis
             If Len(txtAse.Text) = txtAse.MaxLength Then
                 Call Leer_Asesor()
                 ' The amount box is enabled before the result is known. When the advisor does not
-                ' exist, focus goes back to the key box.
+                ' exist, it is disabled again and focus goes back to the key box.
                 txtImp.Enabled = True
                 txtImp.Focus()
                 If Not bolExisteAse Then
                     ErrorProv.SetError(txtAse, "No existe el asesor")
+                    txtImp.Enabled = False
                     txtAse.Focus()
                 Else
                     ErrorProv.SetError(txtAse, "")
@@ -583,6 +584,7 @@ Public Class frmVen_AltComis
                 ' The pesos amount is not recomputed on this path. Registra_Pago stores whatever
                 ' txtImpMn holds, read through Asigna_Campos.
                 txtTca.Text = Format(decTca, "##0.0000").ToString
+                If ValidaCampos() = False Then Exit Sub
                 Call Proceso_Registrar()
                 ' intCRI keeps the grid row last clicked, so after the refresh the same position
                 ' is reselected. Row 0 is skipped because Exhibe_Cdx and Calcula_total already
@@ -756,6 +758,8 @@ Public Class frmVen_AltComis
     Private Sub Proceso_cancelar()
         Call Inicializar_Campos()
         Call Carga_FormatoCdx()
+        Call Calcula_total()
+        Call Botones_ImprimeModifica()
         btnBorrar.Visible = False
         btnGrabar.Visible = False
         txtAse.Enabled = True
@@ -1199,7 +1203,7 @@ Public Class frmVen_AltComis
         Finally
             cmdAse.Dispose()
             dapAse.Dispose()
-            darAse.Close()
+            If darAse IsNot Nothing Then darAse.Close()
             cnnBDAse.Close()
             cnnBDAse.Dispose()
         End Try
