@@ -363,7 +363,7 @@ Public Class frmVen_AltComisGen
         ' or set from the adviser query menu.
         If Len(txtAse.Text) = txtAse.MaxLength Then
             Leer_Asesor()
-            txtVta.Enabled = True
+            txtVta.Enabled = bolExisteAse
             txtVta.Focus()
 
             If bolExisteAse = False Then
@@ -484,8 +484,8 @@ Public Class frmVen_AltComisGen
             Else
                 ErrorProv.SetError(txtDes, "")
                 ' The three amounts are read again because the user may have changed a field
-                ' without pressing Enter in it. The rate is not zero-checked here; Registra_Pago
-                ' does that.
+                ' without pressing Enter in it. ValidaCampos then checks them as the save button
+                ' does.
                 Try
                     decVta = txtVta.Text
                 Catch ex As Exception
@@ -504,6 +504,7 @@ Public Class frmVen_AltComisGen
                     decTca = 1
                 End Try
                 txtTca.Text = Format(decTca, "##0.0000").ToString
+                If ValidaCampos() = False Then : Exit Sub : End If
                 Proceso_Registrar()
                 ' Row 0 needs no reselect because Calcula_total already leaves the grid on row 0
                 ' when there are rows.
@@ -667,6 +668,8 @@ Public Class frmVen_AltComisGen
     Private Sub Proceso_cancelar()
         Inicializar_Campos()
         Carga_FormatoCdx()
+        Calcula_total()
+        Botones_ImprimeModifica()
         btnBorrar.Visible = False
         btnGrabar.Visible = False
         txtAse.Enabled = True
@@ -725,6 +728,11 @@ Public Class frmVen_AltComisGen
                 decSubDls = davCdx(grdCdx.CurrentRowIndex).Item("aCmsDls")
             Catch ex As Exception
                 decSubDls = 0
+            End Try
+            Try
+                decSubMn = decSubDls * CType(davCdx(grdCdx.CurrentRowIndex).Item("aTca"), Decimal)
+            Catch ex As Exception
+                decSubMn = 0
             End Try
             decTotDls = decTotDls + decSubDls
             decTotMn = decTotMn + decSubMn
@@ -968,7 +976,7 @@ Public Class frmVen_AltComisGen
         Finally
             cmdAse.Dispose()
             dapAse.Dispose()
-            darAse.Close()
+            If Not darAse Is Nothing Then darAse.Close()
             cnnBDAse.Close()
             cnnBDAse.Dispose()
         End Try
