@@ -16,6 +16,8 @@ Public Class frmVen_AltaConfig
     Dim strDes As String
     Dim bolExiste As Boolean
     Dim Respuesta
+    Dim bolErrLeer As Boolean
+    Dim bolErrDatos As Boolean
     Private Sub frmVen_AltaGrupos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Inicializar_Campos()
         Exhibe_Gpo()
@@ -55,6 +57,11 @@ Public Class frmVen_AltaConfig
     End Sub
     Private Sub Proceso_LeerCnf()
         Leer_Gpo()
+        If bolErrLeer = True Then
+            tbaPrincipal.Buttons(4).Enabled = False
+            tbaPrincipal.Buttons(6).Enabled = False
+            Exit Sub
+        End If
         Select Case bolExiste
             Case False
                 tbaPrincipal.Buttons(4).Enabled = True
@@ -200,17 +207,19 @@ Public Class frmVen_AltaConfig
         If Respuesta = MsgBoxResult.Yes Then
             ' The configuration row is deleted first, then its products in PolCotPro. Each delete
             ' opens its own connection, and Actualiza_datos shows its own error without
-            ' rethrowing, so the second delete still runs if the first one fails.
+            ' rethrowing and flags it, so the second delete runs only if the first one succeeds.
             strGpo = "DELETE PolCotCnf " & _
                 "WHERE PolCotCnf_Cve = @Cve"
             dapGpo.DeleteCommand = New SqlCommand(strGpo, cnnBDPol)
             strDatos = strGpo
             Actualiza_datos()
-            strGpo = "DELETE PolCotPro " & _
-              "WHERE PolCotPro_Cnf = @Cve"
-            dapGpo.DeleteCommand = New SqlCommand(strGpo, cnnBDPol)
-            strDatos = strGpo
-            Actualiza_datos()
+            If bolErrDatos = False Then
+                strGpo = "DELETE PolCotPro " & _
+                  "WHERE PolCotPro_Cnf = @Cve"
+                dapGpo.DeleteCommand = New SqlCommand(strGpo, cnnBDPol)
+                strDatos = strGpo
+                Actualiza_datos()
+            End If
             Exhibe_Gpo()
             Beep()
         End If
@@ -219,6 +228,7 @@ Public Class frmVen_AltaConfig
 
     Private Sub Leer_Gpo()
         Try
+            bolErrLeer = False
             bolExiste = False
             cnnBDPol.ConnectionString = modstrcnnBDPol
             cnnBDPol.Open()
@@ -241,11 +251,12 @@ Public Class frmVen_AltaConfig
                 End If
             End If
         Catch Excep As Exception
+            bolErrLeer = True
             MessageBox.Show(Excep.Message.ToString)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If Not darGpo Is Nothing Then darGpo.Close()
             cnnBDPol.Close()
             cnnBDPol.Dispose()
         End Try
@@ -253,6 +264,7 @@ Public Class frmVen_AltaConfig
 
     Private Sub Actualiza_datos()
         Try
+            bolErrDatos = False
             cnnBDPol.ConnectionString = modstrcnnBDPol
             cnnBDPol.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDPol)
@@ -260,6 +272,7 @@ Public Class frmVen_AltaConfig
             cmdDatos.Parameters.AddWithValue("@Des", PreparaStr(strDes))
             cmdDatos.ExecuteNonQuery()
         Catch Excep As Exception
+            bolErrDatos = True
             MessageBox.Show(Excep.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
