@@ -24,6 +24,7 @@ Public Class frmVen_AltaGrupos
     Dim strCve As String
     Dim strDes As String
     Dim bolExiste As Boolean
+    Dim bolErrLeer As Boolean
     Dim Respuesta
 
     '----------------------------------------------------------------------
@@ -64,6 +65,11 @@ Public Class frmVen_AltaGrupos
             ' stays editable.
             If Len(txtCve.Text) Then
                 Leer_Gpo()
+                If bolErrLeer Then
+                    tbaPrincipal.Buttons(4).Enabled = False
+                    tbaPrincipal.Buttons(6).Enabled = False
+                    Exit Sub
+                End If
                 ' bolExiste is set by Leer_Gpo. False means a new code, so only saving is offered.
                 Select Case bolExiste
                     Case Is = False
@@ -253,7 +259,8 @@ Public Class frmVen_AltaGrupos
     '----------------------------------------------------------------------
     Private Sub Leer_Gpo()
         Try
-            ' Reset first, so a failed or empty lookup treats the code as new.
+            ' Reset first, so an empty lookup treats the code as new; a failed one is flagged.
+            bolErrLeer = False
             bolExiste = False
             cnnBDPol.ConnectionString = modstrcnnBDPol
             cnnBDPol.Open()
@@ -276,11 +283,12 @@ Public Class frmVen_AltaGrupos
                 End If
             End If
         Catch ex As Exception
+            bolErrLeer = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If Not darGpo Is Nothing Then darGpo.Close()
             cnnBDPol.Close()
             cnnBDPol.Dispose()
         End Try
