@@ -194,7 +194,7 @@ Public Class frmVen_AltaInsCto
             dapIns2.SelectCommand = New SqlCommand(strIns2, cnnBDOpe)
             dasIns2 = New DataSet
             dapIns2.Fill(dasIns2, "tabIns2")
-            datIns2 = dasIns.Tables("tabIns2")
+            datIns2 = dasIns2.Tables("tabIns2")
             If Not dasIns2 Is Nothing Then
                 davIns2 = New DataView
                 davIns2 = dasIns2.Tables("tabIns2").DefaultView
@@ -240,6 +240,7 @@ Public Class frmVen_AltaInsCto
                 ' increase reset.
                 davIns.Item(intI)("aDif") = 0
                 davIns.Item(intI)("aPorInc") = 0
+                Calcular_decPor()
                 Grabar_Insumo()
             End If
         Next
@@ -252,9 +253,9 @@ Public Class frmVen_AltaInsCto
     Private Sub Grabar_Insumo()
         strFechag = Format(datFec.Date, "yyyyMMdd").ToString
         Try
-            ' The Decimal becomes quoted text in the current culture's number format before
+            ' The Decimal becomes quoted text in the invariant number format before
             ' reaching SQL.
-            strIns = "UPDATE PolCotIns SET PolCotIns_Cto = " & PreparaStr(decUltCto) & _
+            strIns = "UPDATE PolCotIns SET PolCotIns_Cto = " & PreparaStr(decUltCto.ToString(System.Globalization.CultureInfo.InvariantCulture)) & _
             " ,PolCotIns_Fec = " & PreparaStr(strFechag) & _
             " WHERE PolCotIns_Ins = " & PreparaStr(strCveIns)
             dapIns.InsertCommand = New SqlClient.SqlCommand(strIns, cnnBDPol)
@@ -294,7 +295,7 @@ Public Class frmVen_AltaInsCto
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If darIns IsNot Nothing Then darIns.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -523,7 +524,7 @@ Public Class frmVen_AltaInsCto
             dapIns.Dispose()
             ' The reader must be closed here; otherwise the next row's ExecuteReader on the same
             ' connection fails.
-            darIns.Close()
+            If darIns IsNot Nothing Then darIns.Close()
         End Try
     End Sub
 
