@@ -116,10 +116,12 @@ Public Class frmVen_AltaInsPrm
         End Try
 
         Try
-            ' Text CDec cannot convert, including an empty box, is saved as 0.
+            ' Text CDec cannot convert, including an empty box, is not saved.
             decPor = CDec(txtPor.Text)
         Catch ex As Exception
-            decPor = CDec(0)
+            MessageBox.Show("Porcentaje no válido", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            txtPor.Focus()
+            Exit Sub
         End Try
 
         Try
