@@ -126,6 +126,12 @@ Public Class frmVen_AltaInsPro
         If Len(Me.txtIns.Text) = Me.txtIns.MaxLength Then
             Me.strCveIns = Me.txtIns.Text
             Leer_CotIns()
+            If Not bolExisteIns Then
+                Beep()
+                Me.ErrorProv.SetError(Me.txtIns, "No existe")
+                Exit Sub
+            End If
+            Me.ErrorProv.SetError(Me.txtIns, "")
             Exhibe_Campos()
             Me.txtCant.Focus()
         End If
@@ -157,6 +163,11 @@ Public Class frmVen_AltaInsPro
         Me.strIns = "SELECT * FROM PolCotPro WHERE PolCotPro_Cnf = " + PreparaStr(Me.txtPro.Text) + _
                     " AND PolCotPro_Ins = " + PreparaStr(Me.strCveIns)
         Leer_CotIns()
+        If Not bolExisteIns Then
+            Beep()
+            Me.ErrorProv.SetError(Me.txtIns, "No existe")
+            Exit Sub
+        End If
         Registra_EnGridIns()
         Grabar_InsumoPro()
         Inicializa_Campos()
@@ -246,7 +257,7 @@ Public Class frmVen_AltaInsPro
         Finally
             Me.cmdIns.Dispose()
             Me.dapIns.Dispose()
-            Me.darIns.Close()
+            If Me.darIns IsNot Nothing Then Me.darIns.Close()
             Me.cnnBDOpe.Close()
             Me.cnnBDOpe.Dispose()
         End Try
@@ -437,8 +448,17 @@ Public Class frmVen_AltaInsPro
         Catch ex As Exception
             intOrd = 1
         End Try
-        ' bolGrd is True only after a click on grdIns. Then the current grid row is overwritten;
-        ' otherwise a new row is appended. Both reset methods set it back to False.
+        If Not bolGrd Then
+            For intK As Integer = 0 To Me.davIns.Count - 1
+                If Me.davIns(intK).Item("aIns").ToString.Trim = strCveIns.Trim Then
+                    Me.grdIns.CurrentRowIndex = intK
+                    bolGrd = True
+                End If
+            Next
+        End If
+        ' bolGrd is True after a click on grdIns or when the supply is already a line. Then the
+        ' current grid row is overwritten; otherwise a new row is appended. Both reset methods set
+        ' it back to False.
         If Not bolGrd Then
             Try
                 With Me.davIns.AddNew
@@ -797,6 +817,17 @@ Public Class frmVen_AltaInsPro
                 Catch ex As Exception
                     intOrd = 1
                 End Try
+                Try
+                    intCan = CInt(Me.txtCant.Text)
+                Catch ex As Exception
+                    intCan = 1
+                End Try
+                If intCan = 0 Then
+                    Beep()
+                    Me.ErrorProv.SetError(Me.txtCant, "Debe indicar una cantidad")
+                    Me.txtCant.Focus()
+                    Exit Sub
+                End If
                 Proceso_Grabar()
                 Try
                     ' Re-sorting keeps the new or edited line in the same group and order sequence
