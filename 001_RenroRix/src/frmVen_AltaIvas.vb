@@ -19,6 +19,7 @@ Public Class frmVen_AltaIvas
     Private intGpo As Integer
     Private strCve As String
     Private bolExiste As Boolean
+    Private bolErrLeer As Boolean
     Private Respuesta
     Dim decPor As Decimal
 
@@ -54,6 +55,11 @@ Public Class frmVen_AltaIvas
         If e.KeyCode = Keys.Enter Or (e.KeyCode = Keys.Down) Then
             If Len(txtCve.Text) <> 0 Then
                 Call Leer_Gpo()
+                If bolErrLeer Then
+                    tbaPrincipal.Buttons(4).Enabled = False
+                    tbaPrincipal.Buttons(6).Enabled = False
+                    Exit Sub
+                End If
                 ' Grabar is always enabled once a code is confirmed. Borrar is enabled only when
                 ' the code already exists.
                 Select Case bolExiste
@@ -175,9 +181,9 @@ Public Class frmVen_AltaIvas
         End Try
         Try
             If bolExiste Then
-                ' decPor is turned into text using the current culture's decimal separator before
+                ' decPor is turned into text using the invariant culture's decimal separator before
                 ' it is quoted.
-                strGpo = "UPDATE PolCotIva SET PolCotIva_Por = " + PreparaStr(decPor) + _
+                strGpo = "UPDATE PolCotIva SET PolCotIva_Por = " + PreparaStr(decPor.ToString(System.Globalization.CultureInfo.InvariantCulture)) + _
                          " WHERE PolCotIva_Cve = " + PreparaStr(txtCve.Text)
                 dapGpo.UpdateCommand = New SqlCommand(strGpo, cnnBDPol)
                 strDatos = strGpo  'Gurada la instrucción para enviarla al módulo de actualización
@@ -187,7 +193,7 @@ Public Class frmVen_AltaIvas
                 Beep()
             Else
                 bolExiste = True
-                strGpo = "INSERT INTO PolCotIva VALUES (" + PreparaStr(txtCve.Text) + "," + PreparaStr(decPor) + ")"
+                strGpo = "INSERT INTO PolCotIva VALUES (" + PreparaStr(txtCve.Text) + "," + PreparaStr(decPor.ToString(System.Globalization.CultureInfo.InvariantCulture)) + ")"
                 dapGpo.InsertCommand = New SqlCommand(strGpo, cnnBDPol)
                 strDatos = strGpo  'Gurada la instrucción para enviarla al módulo de actualización
                 Call Actualiza_datos()
@@ -224,6 +230,7 @@ Public Class frmVen_AltaIvas
 
     Private Sub Leer_Gpo()
         Try
+            bolErrLeer = False
             bolExiste = False
             cnnBDPol.ConnectionString = modstrcnnBDPol
             cnnBDPol.Open()
@@ -245,11 +252,12 @@ Public Class frmVen_AltaIvas
                 End If
             End If
         Catch ex As Exception
+            bolErrLeer = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDPol.Close()
             cnnBDPol.Dispose()
         End Try
