@@ -40,6 +40,7 @@ Public Class frmVen_ConFolios
     Dim strFecha2 As String
     Dim strFilFecha As String
     Dim strFilAge As String
+    Dim strFilUsu As String
     Dim bLoad As Boolean = True
     Dim datFecha1 As Date
     Dim datFecha2 As Date
@@ -102,7 +103,7 @@ Public Class frmVen_ConFolios
                             intFol = 0
                         End Try
 
-                        strFolTxt = StrDup(5 - Len(intFol.ToString), "0") & intFol.ToString()
+                        strFolTxt = intFol.ToString.PadLeft(5, "0"c)
                         mFol = strFolTxt
                         Imprimir_Cot()
 
@@ -156,6 +157,7 @@ Public Class frmVen_ConFolios
 
 
         strFiltro = "(aAge LIKE '*" & modClaveUsuario & "*')"
+        strFilUsu = strFiltro
         davFol.RowFilter = strFiltro
         davFol.Sort = "aFol DESC"
         lblReg.Text = davFol.Count.ToString()
@@ -262,14 +264,14 @@ Public Class frmVen_ConFolios
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
 
-        strFilNombre = "(aCli LIKE " & PreparaStr(txtDes.Text & "*") & ")"
+        strFilNombre = "(aCli LIKE " & PreparaStr(EscapaLike(txtDes.Text) & "*") & ")"
         strFilFecha = "(aFec >= " & PreparaStr(dtpFechaIni.Value.ToShortDateString) & _
                                     " AND aFec <= " & PreparaStr(dtpFechaFin.Value.ToShortDateString) & ")"
         strFilAge = "(aAge = " & PreparaStr(txtAge.Text) & ")"
 
         strFiltro = ""
 
-        strFiltro = strFilFecha
+        strFiltro = strFilUsu & " AND " & strFilFecha
 
         If txtDes.Text <> "" Then strFiltro = strFiltro & " AND " & strFilNombre
         If txtAge.Text <> "" Then strFiltro = strFiltro & " AND " & strFilAge
@@ -385,7 +387,10 @@ Public Class frmVen_ConFolios
             cnnBDSum.Dispose()
 
         Catch ex As Exception
-
+            cnnBDSum.Close()
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            Exit Sub
         End Try
 
         strFol2 = "SELECT * FROM vwCotCot WHERE aFol = " & PreparaStr(intFol)
@@ -416,6 +421,7 @@ Public Class frmVen_ConFolios
                 davFol2 = dasFol2.Tables("tabFol2").DefaultView
             End If
         Catch ex As Exception
+            davFol2 = New DataView
             System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         Finally
             dapFol2.Dispose()
@@ -444,6 +450,18 @@ Public Class frmVen_ConFolios
 
     End Function
 
+    Private Function EscapaLike(ByVal strValor As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In strValor
+            If c = "["c OrElse c = "]"c OrElse c = "*"c OrElse c = "%"c Then
+                sb.Append("[").Append(c).Append("]")
+            Else
+                sb.Append(c)
+            End If
+        Next
+        Return sb.ToString()
+    End Function
+
     Private Sub grdFol_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdFol.Click
         Try
             If grdFol.CurrentRowIndex <> -1 Then grdFol.Select(grdFol.CurrentRowIndex)
@@ -470,7 +488,8 @@ Public Class frmVen_ConFolios
         strPsw = InputBox("Número de usuario. Enter = todos.", "Clave de acceso...")
         strFiltro = ""
 
-        strFiltro = "(aAge LIKE '*" & strPsw & "*')"
+        strFiltro = "(aAge LIKE '*" & Replace(EscapaLike(strPsw), "'", "''") & "*')"
+        strFilUsu = strFiltro
 
         davFol.RowFilter = strFiltro
         lblReg.Text = davFol.Count.ToString()
