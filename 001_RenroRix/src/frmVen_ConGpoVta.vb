@@ -166,10 +166,10 @@ Public Class frmVen_ConGpoVta
                     strTipo = "R"
                     strActividad = "Reporte: " & "Ventas anuales por grupo "
                     ' The print is logged only after the dialog returns without an exception; a
-                    ' failure is swallowed and not logged.
+                    ' failure is shown and not logged.
                     Registra_seguridad()
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 Cursor.Current = Cursors.Default
             Case 6     'Imprime venta_promedio
@@ -199,7 +199,7 @@ Public Class frmVen_ConGpoVta
                         strActividad = "Reporte: " & "Ventas anuales por grupo "
                         Registra_seguridad()
                     Catch ex As Exception
-
+                        MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                 End If
                 Cursor.Current = Cursors.Default
@@ -246,7 +246,7 @@ Public Class frmVen_ConGpoVta
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()   'cierra el datareader
+            If darGpo IsNot Nothing Then darGpo.Close() 'cierra el datareader
             cnnBDOpeGpo.Close()  'Cierra la conexión a la base de datos.
             cnnBDOpeGpo.Dispose()
         End Try
@@ -546,6 +546,7 @@ Public Class frmVen_ConGpoVta
                 davFol2 = dasFol2.Tables("tabFol2").DefaultView
             End If
         Catch ex As Exception
+            davFol2 = New DataView
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapFol2.Dispose()
