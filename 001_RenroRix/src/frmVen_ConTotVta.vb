@@ -150,9 +150,10 @@ Public Class frmVen_ConTotVta
                     strTipo = "R"
                     strActividad = "Reporte: Ventas anuales por grupo "
                     ' The activity is recorded only after the dialog closes without an exception.
-                    ' Because the exception is swallowed, a failure means nothing is recorded.
+                    ' On a failure the error is shown to the user and nothing is recorded.
                     Registra_seguridad()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 Cursor.Current = Cursors.Default
             Case 6
@@ -172,6 +173,7 @@ Public Class frmVen_ConTotVta
                     strActividad = "Reporte: Gráfica de ventas totales - Barras"
                     Registra_seguridad()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 Cursor.Current = Cursors.Default
         End Select
@@ -396,6 +398,7 @@ Public Class frmVen_ConTotVta
                 davFol2 = dasFol2.Tables("tabFol2").DefaultView
             End If
         Catch ex As Exception
+            davFol2 = New DataView
             MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapFol2.Dispose()
