@@ -123,8 +123,8 @@ Public Class frmVen_ConsultarAsesores
                     End Try
                     ' This sets mSalAnt, mDscTot and mPdscTot for the report. It reuses strFecha1,
                     ' strFecha2 and strFilFecha, which Carga_Cdx rebuilds afterwards.
-                    Calcular_SalAnt()
                     Try
+                        Calcular_SalAnt()
                         Carga_Cdx()
                         modDataView = davCdx2
                         frmImp.ShowDialog()
@@ -132,6 +132,7 @@ Public Class frmVen_ConsultarAsesores
                         strActividad = "Reporte: Comisiones.  Asesor " & strCveAse & " " & strNomAse
                         Registra_seguridad()
                     Catch ex As Exception
+                        MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                 Else
                     Try
@@ -142,6 +143,7 @@ Public Class frmVen_ConsultarAsesores
                         strActividad = "Reporte: Asesores."
                         Registra_seguridad()
                     Catch ex As Exception
+                        MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                 End If
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -259,7 +261,7 @@ Public Class frmVen_ConsultarAsesores
                 davCdx2 = dasCdx2.Tables("tblCdx2").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            Throw
         Finally
             dapCdx2.Dispose()
             dasCdx2.Dispose()
