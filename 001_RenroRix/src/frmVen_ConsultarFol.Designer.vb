@@ -872,10 +872,10 @@ Partial Public Class frmVen_ConsultarFol
         'Age
         '
         Me.Age.Alignment = System.Windows.Forms.HorizontalAlignment.Center
-        Me.Age.Format = "aAge"
+        Me.Age.Format = ""
         Me.Age.FormatInfo = Nothing
         Me.Age.HeaderText = "Age"
-        Me.Age.MappingName = "aDom"
+        Me.Age.MappingName = "aAge"
         Me.Age.NullText = ""
         Me.Age.ReadOnly = True
         Me.Age.Width = 30
