@@ -81,9 +81,12 @@ Partial Public Class frmVen_Cotizar2
         strSft = "GarriRa.Exe"
         strSft = strPF & strPath & strSft
 
-        ' GetVersionInfo throws if GarriRa.Exe is not under the folder built above, so the form
-        ' fails to load when the install path differs.
-        lblVer.Text = FileVersionInfo.GetVersionInfo(strSft).FileVersion
+        ' GetVersionInfo throws if GarriRa.Exe is not under the folder built above, so the version
+        ' label is left as it is when the install path differs.
+        Try
+            lblVer.Text = FileVersionInfo.GetVersionInfo(strSft).FileVersion
+        Catch ex As Exception
+        End Try
 
         If mMet = 1 Then AltaDeInsumosToolStripMenuItem.Enabled = False
     End Sub
@@ -125,7 +128,7 @@ Partial Public Class frmVen_Cotizar2
                 Leer_Fol()
 
                 ' The quote number is written back before the quote and its lines are stored. A
-                ' failure here is swallowed, so saving goes on with intFol as read by Leer_Fol.
+                ' failure here is shown and the quote is not saved.
                 Try
                     '~~>
                     strCdx = "UPDATE OpeFol" & _
@@ -136,11 +139,23 @@ Partial Public Class frmVen_Cotizar2
                     strDatos = strCdx
                     Actualiza_datos()
                 Catch ex
+                    System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+                    Beep()
+                    MsgBox(ex.Message)
+                    Return
                 End Try
+                If Not bolActualizaOk Then
+                    System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+                    Return
+                End If
 
                 ' The order is fixed: header, then lines, then print, then refresh and clear.
                 ' Clearing before printing would leave nothing to print.
                 Proceso_GrabarCot()
+                If Not bolActualizaOk Then
+                    System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+                    Return
+                End If
                 Proceso_GrabarCdx()
 
                 Beep()

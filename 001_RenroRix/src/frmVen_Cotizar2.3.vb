@@ -453,6 +453,8 @@ Partial Public Class frmVen_Cotizar2
         Return parDatos
     End Function
 
+    Private bolActualizaOk As Boolean
+
     Private Sub Actualiza_datos()
         Actualiza_datos(New SqlParameter() {})
     End Sub
@@ -460,15 +462,17 @@ Partial Public Class frmVen_Cotizar2
     ''' <summary>
     ''' Each call opens the connection with modstrcnnBDPol and closes and disposes it in Finally.
     ''' strDatos must hold the statement before the call. Errors are shown here and not rethrown, so
-    ''' the caller's Catch never sees them.
+    ''' the caller's Catch never sees them; bolActualizaOk tells whether the statement ran.
     ''' </summary>
     Private Sub Actualiza_datos(ByVal parDatos As SqlParameter())
+        bolActualizaOk = False
         Try
             cnnBDPol.ConnectionString = modstrcnnBDPol
             cnnBDPol.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDPol)
             cmdDatos.Parameters.AddRange(parDatos)
             cmdDatos.ExecuteNonQuery()
+            bolActualizaOk = True
         Catch exDatos As Exception
             MessageBox.Show(exDatos.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
