@@ -153,7 +153,7 @@ Partial Public Class frmVen_Cotizar2
         End Try
         Try
             ' With no current row the index is -1, the lookup throws, and the key is left empty.
-            strCvePro = davPro(grdCnf.CurrentRowIndex)("aCve")
+            strCvePro = davCnf(grdCnf.CurrentRowIndex)("aCve")
         Catch ex As Exception
             strCvePro = ""
         End Try
@@ -284,9 +284,8 @@ Partial Public Class frmVen_Cotizar2
         txtTca.Text = Format(modTca, "#0.00").ToString
         lblPesos.Text = ""
         Leer_Fol()
-        ' Pads the folio to five digits, so 42 becomes "00042". A folio longer than five digits
-        ' gives StrDup a negative count, which it rejects.
-        strFolTxt = StrDup(5 - Len(intFol.ToString), "0") & intFol.ToString
+        ' Pads the folio to five digits, so 42 becomes "00042". A longer folio is used as it is.
+        strFolTxt = intFol.ToString.PadLeft(5, "0"c)
         lblFolio.Text = strFolTxt
         ' With chkNoBorrar checked, the customer data is kept for the next quote.
         If chkNoBorrar.Checked = False Then
