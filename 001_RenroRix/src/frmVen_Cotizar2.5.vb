@@ -237,7 +237,11 @@ Partial Public Class frmVen_Cotizar2
             cnnBDSum.Dispose()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message.ToString)
+            cnnBDSum.Close()
+            cnnBDSum.Dispose()
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            Exit Sub
         End Try
         strFol2 = "SELECT * FROM vwCotCot " & _
                     "WHERE aFol = " + PreparaStr(intFol)
@@ -245,8 +249,8 @@ Partial Public Class frmVen_Cotizar2
 
 
         ' The number is zero-padded to five digits, so 42 becomes 00042. With more than five
-        ' digits the count is negative and StrDup throws.
-        mFol = StrDup(5 - Len(intFol.ToString), "0") & intFol.ToString
+        ' digits it is used as it is.
+        mFol = intFol.ToString.PadLeft(5, "0"c)
 
         Try
             mObs = txtObs.Text.Trim
@@ -319,6 +323,7 @@ Partial Public Class frmVen_Cotizar2
                 davFol2 = dasFol2.Tables("tabFol2").DefaultView
             End If
         Catch ex As Exception
+            davFol2 = New DataView
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapFol2.Dispose()
@@ -517,6 +522,7 @@ Partial Public Class frmVen_Cotizar2
                     decPre = decInst
 
                     decTot = decInst
+                    decIva = decTot * decPorIva / 100
 
                     txtDsc.Focus()
 
