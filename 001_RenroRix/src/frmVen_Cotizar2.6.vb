@@ -227,7 +227,7 @@ Partial Public Class frmVen_Cotizar2
             Try
                 txtPro.Text = davCnf.Item(grdCnf.CurrentRowIndex).Item("aCve")
             Catch ex As Exception
-                txtPro.Text = "" = 1
+                txtPro.Text = ""
             End Try
             '
             ' *****************
@@ -515,7 +515,7 @@ Partial Public Class frmVen_Cotizar2
         Try
             intCan = davCdx.Item(intI).Item("aCan")
         Catch ex As Exception
-            decPre = 0
+            intCan = 0
         End Try
         Try
             ' The discount is taken from the list price aPreLis, so applying it again replaces the
