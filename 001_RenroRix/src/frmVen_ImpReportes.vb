@@ -110,10 +110,10 @@ Public Class frmVen_ImpReportes
                     ' report. Parameters are set after SetDataSource here and in every other case.
                     CType(cyrReporte1, CrystalDecisions.CrystalReports.Engine.ReportDocument).SetParameterValue("NombreEmpresa", modNombreEmpresa)
                     ' Routing for case 1. When mImpReg is "1", character 1 of mVecPol picks screen
-                    ' or no screen. On the screen path the report is shown only if character 3 is
-                    ' also "1". On the no-screen path it is printed and the form closed only if
+                    ' or no screen. On the screen path the report is shown whatever character 3
+                    ' holds. On the no-screen path it is printed and the form closed only if
                     ' character 3 is "1". Any other mImpReg shows the report on screen. So "1x1"
-                    ' shows it, "0x1" prints it, and "1x0" or "0x0" leave the viewer empty with no
+                    ' and "1x0" show it, "0x1" prints it, and "0x0" leaves the viewer empty with no
                     ' message.
                     If mImpReg = "1" Then ' Imprimir a archivo
                         ' Mid counts from 1. When mVecPol is shorter than the start position, Mid
@@ -122,6 +122,8 @@ Public Class frmVen_ImpReportes
                         If Mid(mVecPol, 1, 1) = "1" Then 'Desea exhibir en pantalla
                             ' Archive, Exhiba reporte en pantalla
                             If Mid(mVecPol, 3, 1) <> "1" Then 'desea archivar
+                                Me.CrystalReportViewer1.ReportSource = cyrReporte1
+                                Me.CrystalReportViewer1.Zoom(1)
                             Else
                                 ' Screen path with character 3 set. The viewer gets the report and
                                 ' Zoom(1) fits it to page width.
