@@ -63,9 +63,9 @@ Partial Public Class frmVen_MenuPrincipal
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString())
         Finally
-            cmdCiudades.Dispose()
+            If cmdCiudades IsNot Nothing Then cmdCiudades.Dispose()
             dapCiudades.Dispose()
-            darCiudades.Close()
+            If darCiudades IsNot Nothing Then darCiudades.Close()
             cnnBDOpeCiu.Close()
             cnnBDOpeCiu.Dispose()
         End Try
@@ -346,6 +346,7 @@ Partial Public Class frmVen_MenuPrincipal
             End If
 
         Catch ex As Exception
+            davFol2 = New DataView
             MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapFol2.Dispose()
