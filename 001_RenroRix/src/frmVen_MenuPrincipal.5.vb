@@ -372,7 +372,7 @@ Partial Public Class frmVen_MenuPrincipal
         'Grabar
         Grabar_parametros()
 
-        strPath = Mid$(CurDir(), 1, 2) & "\Windows\System32\diCrPKI.dll"
+        strPath = Environment.GetFolderPath(Environment.SpecialFolder.System) & "\diCrPKI.dll"
         If File.Exists(strPath) = False Then
 
             'intentar renombrar
@@ -403,7 +403,7 @@ Partial Public Class frmVen_MenuPrincipal
             Try
                 'Copiar diCrPKI.dll
                 strFue = strPF & "\Valdora Soft\Control de Servicios\diCrPKI.dll"
-                strDes = Mid$(CurDir(), 1, 2) & "\Windows\System32\diCrPKI.dll"
+                strDes = Environment.GetFolderPath(Environment.SpecialFolder.System) & "\diCrPKI.dll"
                 FileCopy(strFue, strDes)
             Catch ex As Exception
             End Try
@@ -412,6 +412,7 @@ Partial Public Class frmVen_MenuPrincipal
                 Beep()
                 MessageBox.Show("El Sistema de Facturación Electrónica," & Chr(13) & "Requiere del archivo diCrPKI.dll." & Chr(13) & Chr(13) & "Se cerrará la aplicación.", "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Me.Close()
+                Exit Sub
             End If
         End If
 
