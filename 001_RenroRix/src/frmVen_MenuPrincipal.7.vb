@@ -111,7 +111,7 @@ Partial Public Class frmVen_MenuPrincipal
         Finally
             cmdCxc.Dispose()
             dapCxc.Dispose()
-            darCxc.Close()
+            If darCxc IsNot Nothing Then darCxc.Close()
             cnnBDCxc.Close()
             cnnBDCxc.Dispose()
         End Try
@@ -188,8 +188,12 @@ Partial Public Class frmVen_MenuPrincipal
         ' lower-left) and infers the fourth, so only index 3 is dropped.
         ReDim Preserve corners_new(2)
         gr_new.DrawImage(bmWide, corners_new)
+        gr_new.Dispose()
+        bmWide.Dispose()
 
+        Dim bmOld As Image = PicLogo.Image
         PicLogo.Image = bmNew
+        If bmOld IsNot Nothing AndAlso bmOld IsNot PicLogoF.Image Then bmOld.Dispose()
 
         ' After the 360-degree frame the spin stops and restarts at 1 degree. Timer2 enables it
         ' again.
