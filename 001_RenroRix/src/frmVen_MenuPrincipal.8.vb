@@ -422,14 +422,14 @@ Partial Public Class frmVen_MenuPrincipal
 
     Private Sub ModificaPasswordSql()
         Try
-            cnnBDOpe.ConnectionString = strcnnBDOpe
+            cnnBDOpe.ConnectionString = modstrcnnBDOpe
             cnnBDOpe.Open()
             strParametros = "EXEC sp_password " & PreparaStr(modPswSql) & ", " & PreparaStr(modPswSqlNew) & ", " & PreparaStr(modSa)
-            cmdParametros = New SqlCommand(strParametros, cnnBDSEG)
-            dapParametros.UpdateCommand = New SqlCommand(strParametros, cnnBDSEG)
+            cmdParametros = New SqlCommand(strParametros, cnnBDOpe)
+            dapParametros.UpdateCommand = New SqlCommand(strParametros, cnnBDOpe)
             cmdParametros.ExecuteNonQuery()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message.ToString)
         Finally
             dapParametros.Dispose()
             cmdParametros.Dispose()
@@ -487,7 +487,7 @@ Partial Public Class frmVen_MenuPrincipal
         Finally
             cmdPrm.Dispose()
             dapPrm.Dispose()
-            darPrm.Close()
+            If darPrm IsNot Nothing Then darPrm.Close()
             cnnBDPol.Close()
             cnnBDPol.Dispose()
 
