@@ -68,11 +68,17 @@ Partial Public Class frmVen_ModVta2
                     Proceso_grabar()
 
                 Catch ex As Exception
-
+                    Cursor.Current = Cursors.Default
+                    MessageBox.Show(ex.Message)
+                    Exit Sub
                 End Try
+                If bolVtaGrabada = False Then
+                    Cursor.Current = Cursors.Default
+                    Exit Sub
+                End If
 
-                ' Proceso_cancelar runs whether or not Proceso_grabar threw, because the exception
-                ' is caught and dropped. The form resets either way.
+                ' Proceso_cancelar runs only after Proceso_grabar succeeds. A failed save keeps
+                ' the form as is.
                 Proceso_cancelar()
                 Cursor.Current = Cursors.Default
 
@@ -100,9 +106,16 @@ Partial Public Class frmVen_ModVta2
                     Proceso_grabar()
 
                 Catch ex As Exception
+                    Cursor.Current = Cursors.Default
+                    MessageBox.Show(ex.Message)
+                    Exit Sub
                 End Try
+                If bolVtaGrabada = False Then
+                    Cursor.Current = Cursors.Default
+                    Exit Sub
+                End If
 
-                ' Printing runs even if the save threw, since the catch above is empty.
+                ' Printing runs only after the save succeeds.
                 Imprimir_Venta()
                 Proceso_cancelar()
                 Cursor.Current = Cursors.Default
@@ -131,6 +144,7 @@ Partial Public Class frmVen_ModVta2
                 ' button does the same.
                 strCdx = "SELECT * FROM vwCdx WHERE aFol = " & PreparaStr(txtFol.Text)
                 Exhibe_Cdx()
+                Calcula_TotalCdx()
                 Cursor.Current = Cursors.Default
 
             Case 12
@@ -142,6 +156,7 @@ Partial Public Class frmVen_ModVta2
 
                 strCdx = "SELECT * FROM vwCdx WHERE aFol = " & PreparaStr(txtFol.Text)
                 Exhibe_Cdx()
+                Calcula_TotalCdx()
                 Cursor.Current = Cursors.Default
 
 
