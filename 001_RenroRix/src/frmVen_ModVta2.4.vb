@@ -185,8 +185,16 @@ Partial Public Class frmVen_ModVta2
         If e.KeyCode = System.Windows.Forms.Keys.Return Or e.KeyCode = System.Windows.Forms.Keys.Down Then
             ' Enter on the description commits the line the same way the btnGrabar2 button does.
             datFec = dtpFecP.Value.Date
-            decCar = CDec(txtCarP.Text)
-            decAbo = CDec(txtAboP.Text)
+            Try
+                decCar = CDec(txtCarP.Text)
+            Catch eLeer As Exception
+                decCar = 0
+            End Try
+            Try
+                decAbo = CDec(txtAboP.Text)
+            Catch eLeer As Exception
+                decAbo = 0
+            End Try
             strDesc = txtDesP.Text.Trim
 
             Registra_EnGridCdx()
@@ -229,22 +237,22 @@ Partial Public Class frmVen_ModVta2
         Cursor.Current = Cursors.WaitCursor
 
         If chkImpVta.Checked Then
-            Mid(mVecPol, 2, 1) = "0"
+            Mid(mVecPol, 2, 1) = "1"
         Else
             Mid(mVecPol, 2, 1) = "0"
         End If
         If chkImpEdoCta.Checked Then
-            Mid(mVecPol, 3, 1) = "0"
+            Mid(mVecPol, 3, 1) = "1"
         Else
             Mid(mVecPol, 3, 1) = "0"
         End If
         If chkImpFac.Checked Then
-            Mid(mVecPol, 4, 1) = "0"
+            Mid(mVecPol, 4, 1) = "1"
         Else
             Mid(mVecPol, 4, 1) = "0"
         End If
         If chkImpPed.Checked Then
-            Mid(mVecPol, 5, 1) = "0"
+            Mid(mVecPol, 5, 1) = "1"
         Else
             Mid(mVecPol, 5, 1) = "0"
         End If
@@ -320,13 +328,14 @@ Partial Public Class frmVen_ModVta2
             dapFol2.Fill(dasFol2, "tabFol2")
             datFol2 = dasFol2.Tables("tabFol2")
             ' davFol2 is replaced with the default view of the freshly filled table. If the fill
-            ' fails, the message is shown and davFol2 keeps its previous view.
+            ' fails, the message is shown and davFol2 is left as an empty view.
             If dasFol2 Is Nothing Then
             Else
                 davFol2 = New DataView
                 davFol2 = dasFol2.Tables("tabFol2").DefaultView
             End If
         Catch ex As Exception
+            davFol2 = New DataView
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapFol2.Dispose()
@@ -427,8 +436,16 @@ Partial Public Class frmVen_ModVta2
 
     Private Sub btnGrabar2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGrabar2.Click
         datFec = dtpFecP.Value.Date
-        decCar = CDec(txtCarP.Text)
-        decAbo = CDec(txtAboP.Text)
+        Try
+            decCar = CDec(txtCarP.Text)
+        Catch eLeer As Exception
+            decCar = 0
+        End Try
+        Try
+            decAbo = CDec(txtAboP.Text)
+        Catch eLeer As Exception
+            decAbo = 0
+        End Try
         strDesc = txtDesP.Text.Trim
 
         Registra_EnGridCdx()
@@ -627,9 +644,9 @@ Partial Public Class frmVen_ModVta2
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCdx.Dispose()
+            If cmdCdx IsNot Nothing Then cmdCdx.Dispose()
             dapCdx.Dispose()
-            darCdx.Close()
+            If darCdx IsNot Nothing Then darCdx.Close()
             cnnBDCdx.Close()
             cnnBDCdx.Dispose()
         End Try
