@@ -61,7 +61,7 @@ Partial Public Class frmVen_ModVta2
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If darIns IsNot Nothing Then darIns.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -192,9 +192,6 @@ Partial Public Class frmVen_ModVta2
         'CALCULA EL TOTAL PARA PESOS
         decTotPes = decTot * modTca
 
-        'CALCULA EL IVA EN PESOS DEL TOTAL
-        decIvaPre = Math.Round((decTotPes * decPiva) / 100, 2)
-
         'CALCULA EL PORCENTAJE DE COMISION
         If decPdsc > 10 Then
             decDscAdi = (decPdsc - 10) / 2
@@ -234,6 +231,10 @@ Partial Public Class frmVen_ModVta2
         Catch ex As Exception
             decMes = 1
         End Try
+        If decMes = 0 Then
+            decMes = 1
+            txtMes.Text = Format(decMes, "#0")
+        End If
 
         'OBTIENE EL INTERES ANUAL
         Try
@@ -248,6 +249,9 @@ Partial Public Class frmVen_ModVta2
         Catch ex As Exception
             decPiva = 0
         End Try
+
+        'CALCULA EL IVA EN PESOS DEL TOTAL
+        decIvaPre = Math.Round((decTotPes * decPiva) / 100, 2)
 
         'CALCULA EL ANTICIPO MAS IVA
         decAntIva = Math.Round(decAnt * (1 + decPiva / 100), 2)
@@ -368,7 +372,7 @@ Partial Public Class frmVen_ModVta2
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
             cnnBDOpeCli.Close()
             cnnBDOpeCli.Dispose()
         End Try
@@ -376,6 +380,8 @@ Partial Public Class frmVen_ModVta2
     Private Sub Leer_Ciudad()
         Try
             lblCiu.Text = ""
+            lblNomCiu.Text = ""
+            strEdo = ""
 
             cnnBDOpeCiu.ConnectionString = modstrcnnBDOpe
             cnnBDOpeCiu.Open()
@@ -402,7 +408,7 @@ Partial Public Class frmVen_ModVta2
         Finally
             cmdCiu.Dispose()
             dapCiu.Dispose()
-            darCiu.Close()
+            If darCiu IsNot Nothing Then darCiu.Close()
             cnnBDOpeCiu.Close()
             cnnBDOpeCiu.Dispose()
         End Try
@@ -432,7 +438,7 @@ Partial Public Class frmVen_ModVta2
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -496,7 +502,7 @@ Partial Public Class frmVen_ModVta2
         Finally
             cmdAse.Dispose()
             dapAse.Dispose()
-            darAse.Close()
+            If darAse IsNot Nothing Then darAse.Close()
             cnnBDPolAse.Close()
             cnnBDPolAse.Dispose()
         End Try
@@ -532,7 +538,7 @@ Partial Public Class frmVen_ModVta2
         Finally
             cmdDes.Dispose()
             dapDes.Dispose()
-            darDes.Close()
+            If darDes IsNot Nothing Then darDes.Close()
             cnnBDPolDes.Close()
             cnnBDPolDes.Dispose()
         End Try
@@ -735,7 +741,7 @@ Partial Public Class frmVen_ModVta2
         Finally
             cmdPrm.Dispose()
             dapPrm.Dispose()
-            darPrm.Close()
+            If darPrm IsNot Nothing Then darPrm.Close()
             cnnBDPol.Close()
             cnnBDPol.Dispose()
         End Try
