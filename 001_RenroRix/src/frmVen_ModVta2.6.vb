@@ -124,7 +124,7 @@ Partial Public Class frmVen_ModVta2
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
         End Try
@@ -164,7 +164,7 @@ Partial Public Class frmVen_ModVta2
         Finally
             cmdZon.Dispose()
             dapZon.Dispose()
-            darZon.Close()
+            If darZon IsNot Nothing Then darZon.Close()
             cnnBDOpeZon.Close()
             cnnBDOpeZon.Dispose()
         End Try
@@ -199,19 +199,22 @@ Partial Public Class frmVen_ModVta2
         Finally
             cmdIva.Dispose()
             dapIva.Dispose()
-            darIva.Close()
+            If darIva IsNot Nothing Then darIva.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
     End Sub
 
     Private Sub Proceso_grabar()
-
+        bolVtaGrabada = False
         If ValidaCampos() = False Then
             Exit Sub
         End If
         strFolio = txtFol.Text
         Grabar_Vta()
+        If bolVtaGrabada = False Then
+            Exit Sub
+        End If
         Try
             decCms = CDec(lblCms.Text)
 
@@ -228,6 +231,8 @@ Partial Public Class frmVen_ModVta2
         Registra_seguridad()
     End Sub
 
+
+    Private bolVtaGrabada As Boolean
 
     Private Sub Grabar_Vta()
         strFechaG = Format(CDate(dtpFec.Text), "yyyyMMdd").ToString
@@ -284,6 +289,7 @@ Partial Public Class frmVen_ModVta2
             dapCdx.InsertCommand = New SqlCommand(strCdx, cnnBDPol)
             strDatos = strCdx
             Actualiza_datos()
+            bolVtaGrabada = bolActualizaOk
             Beep()
 
         Catch vError As Exception
@@ -370,7 +376,7 @@ Partial Public Class frmVen_ModVta2
         Finally
             cmdCms.Dispose()
             dapCms.Dispose()
-            darCms.Close()
+            If darCms IsNot Nothing Then darCms.Close()
             cnnBDCms.Close()
             cnnBDCms.Dispose()
         End Try
@@ -537,7 +543,7 @@ Partial Public Class frmVen_ModVta2
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
-            darFol.Close()
+            If darFol IsNot Nothing Then darFol.Close()
             cnnBDFol.Close()
             cnnBDFol.Dispose()
         End Try
