@@ -4,6 +4,7 @@ Imports System.Net.Mail
 
 Partial Public Class frmVen_ModVta2
     Inherits System.Windows.Forms.Form
+    Private bolActualizaOk As Boolean
 
     Sub Proceso_borrar()
         intMensaje = 1
@@ -13,9 +14,12 @@ Partial Public Class frmVen_ModVta2
                 strHoj = "DELETE PolVta WHERE PolVta_Cve = " & PreparaStr(strClave)
                 dapHoj.DeleteCommand = New SqlClient.SqlCommand(strHoj, cnnBDPol)
                 strDatos = strHoj
-                ' Actualiza_datos shows its own error and does not rethrow, so the audit entry
-                ' below is written whether or not the delete ran.
+                ' Actualiza_datos shows its own error and does not rethrow; the audit entry
+                ' below is written only when the delete ran.
                 Actualiza_datos()
+                If Not bolActualizaOk Then
+                    Exit Try
+                End If
                 strTipo = "B"
                 ' The activity text is cut to its first 200 characters before it is logged.
                 If Len(strActividad) > 200 Then
@@ -33,6 +37,7 @@ Partial Public Class frmVen_ModVta2
         Proceso_cancelar()
     End Sub
     Sub Actualiza_datos()
+        bolActualizaOk = False
         Try
             ' The connection string is set on every call because the Finally block closes and
             ' disposes the shared connection.
@@ -40,6 +45,7 @@ Partial Public Class frmVen_ModVta2
             cnnBDPol.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDPol)
             cmdDatos.ExecuteNonQuery()
+            bolActualizaOk = True
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.ERROR)
         Finally
@@ -166,7 +172,7 @@ Partial Public Class frmVen_ModVta2
                 ErrorProv.SetError(lblSal, "Saldos diferentes")
                 Exit Function
             Else
-                ErrorProv.SetError(lblCar, "")
+                ErrorProv.SetError(lblSal, "")
             End If
         End If
 
@@ -316,7 +322,7 @@ Partial Public Class frmVen_ModVta2
                     ' bolInter becomes True only after Send succeeds, which is what Enviar_Correo
                     ' checks.
                     bolInter = True
-                    ' The attachments are disposed only after a successful send, which releases
+                    ' The attachments are disposed after a successful send, which releases
                     ' the file.
                     objMessage.Attachments.Dispose()
                 Catch exc1
@@ -324,6 +330,10 @@ Partial Public Class frmVen_ModVta2
                 End Try
             Catch exc2
                 MessageBox.Show(exc2.Message.ToString)
+            Finally
+                If objMessage IsNot Nothing Then objMessage.Dispose()
+                If TypeOf objCliente Is IDisposable Then DirectCast(objCliente, IDisposable).Dispose()
+                Anexo.Dispose()
             End Try
         Catch exc3
             MessageBox.Show(exc3.Message.ToString)
@@ -433,9 +443,14 @@ Partial Public Class frmVen_ModVta2
             tbaPrincipal.Buttons(2).Enabled = False
         End If
         lblReg1.Text = davIns.Count.ToString
-        ' This comparison throws if lblGndTot does not hold a number; ValidaCampos maps that case
-        ' to 0 instead.
-        If CDec(lblGndTot.Text) = CDec(lblTot.Text) Then
+        ' A blank or non-numeric lblGndTot counts as 0 here, as in ValidaCampos.
+        Dim decGnd As Decimal = 0
+        Try
+            decGnd = CDec(lblGndTot.Text)
+        Catch exc3 As Exception
+            decGnd = 0
+        End Try
+        If decGnd = CDec(lblTot.Text) Then
             lblMsg.ForeColor = Color.Blue
             lblMsg.Text = "SALDOS IGUALES"
         Else
