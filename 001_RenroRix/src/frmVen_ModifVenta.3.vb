@@ -49,8 +49,8 @@ Partial Public Class frmVen_ModifVenta
             Case 2 ' Guardar
                 Try
 
-                    ' Grabar_Vta and Actualiza_datos show their own errors and do not rethrow, so
-                    ' the form is always cleared after Save, even when the update failed.
+                    ' Grabar_Vta shows the error and rethrows it, so the form is cleared only
+                    ' when the update succeeded.
                     Grabar_Vta()
                     Proceso_cancelar()
                     txtFol.Enabled = True
@@ -265,11 +265,11 @@ Partial Public Class frmVen_ModifVenta
                         decCms = 0
                     End Try
 
-                    ' This derives the commission ratio from commission over subtotal. For
-                    ' example, Cms 50 and Sub2 1000 give 0.05, shown as "0.05". A zero or negative
+                    ' This derives the commission percent from commission over subtotal. For
+                    ' example, Cms 50 and Sub2 1000 give 5, shown as "5.00". A zero or negative
                     ' subtotal gives 0 and never divides.
                     If decSub2 > 0 Then
-                        decPcms = decCms / decSub2
+                        decPcms = decCms / decSub2 * 100
                     Else
                         decPcms = 0
                     End If
@@ -384,7 +384,7 @@ Partial Public Class frmVen_ModifVenta
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
-            darFol.Close()
+            If darFol IsNot Nothing Then darFol.Close()
             cnnBDFol.Close()
             cnnBDFol.Dispose()
         End Try
@@ -429,7 +429,7 @@ Partial Public Class frmVen_ModifVenta
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
             cnnBDOpeCli.Close()
             cnnBDOpeCli.Dispose()
         End Try
@@ -490,6 +490,7 @@ Partial Public Class frmVen_ModifVenta
             Beep()
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             dapCdx.Dispose()
         End Try
@@ -504,7 +505,7 @@ Partial Public Class frmVen_ModifVenta
 
     ''' <summary>
     ''' This runs whatever SQL is in strDatos on a fresh connection to the sales database. Errors
-    ''' are shown here and not rethrown.
+    ''' are rethrown to the caller, which shows them.
     ''' </summary>
     Private Sub Actualiza_datos()
         Try
@@ -515,7 +516,7 @@ Partial Public Class frmVen_ModifVenta
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDPol.Close()
