@@ -130,9 +130,9 @@ Partial Public Class frmVen_ModifVenta
             MessageBox.Show(ex.Message.ToString)
 
         Finally
-            cmdIva.Dispose()
+            If cmdIva IsNot Nothing Then cmdIva.Dispose()
             dapIva.Dispose()
-            darIva.Close()
+            If darIva IsNot Nothing Then darIva.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
 
@@ -307,6 +307,10 @@ Partial Public Class frmVen_ModifVenta
         ' for each month, and the result is split into equal payments. Example: decTot 10,000 with
         ' a 20% down payment leaves 8,000 financed; at 24% for 12 months that is 8,000 × 1.24 =
         ' 9,920, or 826.67 a month.
+        If decMes = 0 Then
+            decMes = 1.0
+            txtMes.Text = Format(decMes, "#0")
+        End If
         decImpMes = Math.Round(((decTot - decAnt) * (1 + ((decPint / 100) / 12 * decMes))) / decMes, 2)
         txtImpMes.Text = Format(decImpMes, "#,##0.00")
 
@@ -697,11 +701,11 @@ Partial Public Class frmVen_ModifVenta
             decTem = decMes * decImpMes + decAnt
             decInt = decTem - decTot
 
-            If decInt > 0 Then
-                ' Here decPint is total interest as a percentage of the financed amount, with no
-                ' division by months. Calcular_decImpMes is not called afterwards, so the typed
+            If decInt > 0 And (decTot - decAnt) > 0 And decMes > 0 Then
+                ' Here decPint is the annual rate that gives this interest on the financed amount
+                ' over decMes months. Calcular_decImpMes is not called afterwards, so the typed
                 ' instalment stays as entered.
-                decPint = ((decInt / (decTot - decAnt)) * 100)
+                decPint = ((decInt / (decTot - decAnt)) * 100) * 12 / decMes
             Else
                 decPint = 0.0
             End If
@@ -833,13 +837,16 @@ Partial Public Class frmVen_ModifVenta
             txtInt.Text = Format(decInt, "#,##0.00")
 
             decTem = decTot - decAnt
-            If decTem > 0 Then
-                ' The rate comes from the typed interest over the financed amount. The instalment
-                ' is not recomputed, and Calcular_decInt is skipped so the typed interest is kept.
-                decPint = decInt / decTem * 100
+            If decTem > 0 And decMes > 0 Then
+                ' The annual rate comes from the typed interest over the financed amount and the
+                ' months. The instalment is not recomputed, and Calcular_decInt is skipped so the
+                ' typed interest is kept.
+                decPint = decInt / decTem * 100 * 12 / decMes
             Else
                 decPint = 0.0
             End If
+
+            txtPInt.Text = Format(decPint, "##0.00")
 
             Asignar_decPiva()
             Calcular_decAntIva()
