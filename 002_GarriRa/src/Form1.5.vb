@@ -10,6 +10,8 @@ Partial Public Class Form1
 
 #Region "Declaraciones"
 
+    Private bolCotGrabada As Boolean
+
 #End Region
 
 #Region "Procesos"
@@ -35,7 +37,7 @@ Partial Public Class Form1
                 End If
                 ErrorProv.SetError(txtIns, "")
                 Leer_Fol()
-                lblFolio.Text = StrDup(5 - Len(intFol.ToString), "0") & intFol.ToString
+                lblFolio.Text = intFol.ToString.PadLeft(5, "0"c)
 
                 Try
                     strCdx = "UPDATE OpeFol SET OpeFol_FolCot = " & PreparaStr(CStr(intFol)) & " WHERE OpeFol_Cve = " & PreparaStr("0001")
@@ -43,9 +45,20 @@ Partial Public Class Form1
                     strDatos = strCdx
                     Actualiza_datos()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Cursor.Current = Cursors.Default
+                    Exit Select
                 End Try
+                If Not bolActualizaOk Then
+                    Cursor.Current = Cursors.Default
+                    Exit Select
+                End If
 
                 Proceso_GrabarCot()
+                If bolCotGrabada = False Then
+                    Cursor.Current = Cursors.Default
+                    Exit Select
+                End If
                 Proceso_GrabarCdx()
                 Beep()
                 Imprimir_Cot()
@@ -194,7 +207,7 @@ Partial Public Class Form1
 
         If e.KeyCode = 13 Or e.KeyCode = 40 Then
             Try
-                decPre = CInt(txtPre.Text)
+                decPre = CDec(txtPre.Text)
             Catch ex As Exception
                 decPre = 0
             End Try
@@ -224,7 +237,7 @@ Partial Public Class Form1
 
         If e.KeyCode = 13 Or e.KeyCode = 40 Then
             Try
-                decPorDsc = CInt(txtDsc.Text)
+                decPorDsc = CDec(txtDsc.Text)
             Catch ex As Exception
                 decPorDsc = 0
             End Try
@@ -410,6 +423,7 @@ Partial Public Class Form1
     Private Sub Proceso_GrabarCot()
 
         strFechag = Format(Now, "yyyyMMdd HH:mm:ss").ToString
+        bolCotGrabada = False
         Try
             strCli = txtCli.Text.Trim
         Catch ex As Exception
@@ -501,6 +515,7 @@ Partial Public Class Form1
 
             strDatos = strCdx
             Actualiza_datos()
+            bolCotGrabada = bolActualizaOk
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
