@@ -130,7 +130,10 @@ Partial Public Class Form1
         Next intI
     End Sub
 
+    Private bolActualizaOk As Boolean
+
     Private Sub Actualiza_datos()
+        bolActualizaOk = False
         Try
             ' The methods that open cnnBDPol also dispose it when done, so the connection string
             ' is assigned again before each Open.
@@ -138,6 +141,7 @@ Partial Public Class Form1
             cnnBDPol.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDPol)
             cmdDatos.ExecuteNonQuery()
+            bolActualizaOk = True
         Catch e As Exception
             MessageBox.Show(e.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
@@ -312,7 +316,7 @@ Partial Public Class Form1
         End Try
         Try
             ' Falls back to a blank key when no row can be read at the grid's current index.
-            strCvepro = davPro(grdCnf.CurrentRowIndex).Item("aCve")
+            strCvepro = davCnf(grdCnf.CurrentRowIndex).Item("aCve")
         Catch ex As Exception
             strCvepro = ""
         End Try
@@ -421,9 +425,8 @@ Partial Public Class Form1
     Private Sub Inicializar_Campos()
         ' Leer_Fol runs first so that intFol holds the next folio before it is shown.
         Leer_Fol()
-        ' Pads the folio to five digits, e.g. 42 becomes "00042". A folio of six or more digits
-        ' gives StrDup a negative count, which raises an exception.
-        strFolTxt = StrDup(5 - Len(intFol.ToString), "0") & intFol.ToString
+        ' Pads the folio to five digits, e.g. 42 becomes "00042". A longer folio is used as it is.
+        strFolTxt = intFol.ToString.PadLeft(5, "0"c)
         lblFolio.Text = strFolTxt
         If Not chkNoBorrar.Checked Then
             txtCli.Text = "" : txtCont.Text = "" : txtTel.Text = "" : txtCorEle.Text = "" : txtRef.Text = ""
