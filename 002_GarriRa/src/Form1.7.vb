@@ -389,6 +389,10 @@ Partial Public Class Form1
 
 
         Catch ex As Exception
+            Cursor.Current = Cursors.Default
+            MessageBox.Show(ex.Message.ToString, "Error", _
+                            MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
 
         ' The folio number is a plain integer that PreparaStr puts into the query text.
@@ -396,7 +400,7 @@ Partial Public Class Form1
         Cargar_Folio()
 
         ' The folio is left-padded with zeros to five characters, so 42 becomes 00042.
-        mFol = StrDup(5 - Len(intFol.ToString), "0") & intFol.ToString
+        mFol = intFol.ToString.PadLeft(5, "0"c)
         Try
             mObs = txtObs.Text.Trim
         Catch ex As Exception
@@ -435,6 +439,7 @@ Partial Public Class Form1
             End If
 
         Catch ex As Exception
+            davFol2 = New DataView
             MessageBox.Show(ex.Message.ToString, "Error", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
