@@ -335,8 +335,9 @@ Partial Public Class Form1
             End If
         Catch ex As Exception
 
-            ' On any failure davPro is not reassigned and keeps the previous view, so the caller's
-            ' Count check sees the old rows.
+            ' On any failure davPro is replaced by an empty view, so the caller's Count check
+            ' sees no rows.
+            davPro = New DataView
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
 
@@ -432,7 +433,7 @@ Partial Public Class Form1
 
     Private Sub Procesa_grid()
         ' The trailing * makes the filter match descriptions that begin with the typed text.
-        strFiltro = ("(aDes LIKE " & PreparaStr(txtNombre.Text & "*") & ")")
+        strFiltro = ("(aDes LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")")
         davIns.RowFilter = strFiltro
         grdIns.DataSource = davIns
         ' CurrentRowIndex is -1 when the view is empty, so the first row is selected only when
@@ -443,6 +444,18 @@ Partial Public Class Form1
         End If
         lblIns.Text = davIns.Count.ToString
     End Sub
+
+    Private Function EscapaLike(ByVal s As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In s
+            If c = "["c OrElse c = "]"c OrElse c = "*"c OrElse c = "%"c Then
+                sb.Append("[").Append(c).Append("]")
+            Else
+                sb.Append(c)
+            End If
+        Next
+        Return sb.ToString
+    End Function
 
     Private Sub Procesa_grid2()
         intTip = cmbSel.SelectedIndex
