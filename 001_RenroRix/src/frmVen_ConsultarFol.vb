@@ -1249,7 +1249,7 @@ Public Class frmVen_ConsultarFol
 
     ''' <summary>
     ''' Callers set strFol2 first. The results replace dasFol2 and davFol2, and on an error davFol2
-    ''' keeps the previous view.
+    ''' is left as an empty view.
     ''' </summary>
     Private Sub Cargar_Folio()
 
@@ -1272,6 +1272,7 @@ Public Class frmVen_ConsultarFol
                 davFol2 = dasFol2.Tables("tabFol2").DefaultView
             End If
         Catch ex As Exception
+            davFol2 = New DataView
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapFol2.Dispose()
