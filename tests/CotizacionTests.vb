@@ -263,6 +263,12 @@ Public Class CotizacionTests
             Dim arrFol = dav.Cast(Of DataRowView).Select(Function(r) CInt(r("aFol"))).ToArray()
             Assert.Contains(99901, arrFol)
             Assert.DoesNotContain(99902, arrFol)
+            ' Otra fecha vuelve a filtrar sin dejar ver las de otro agente.
+            CType(Ctl(frm, "dtpFechaIni"), DateTimePicker).Value = Today.AddDays(-2)
+            dav = CType(Ctl(frm, "grdFol"), DataGrid).DataSource
+            arrFol = dav.Cast(Of DataRowView).Select(Function(r) CInt(r("aFol"))).ToArray()
+            Assert.Contains(99901, arrFol)
+            Assert.DoesNotContain(99902, arrFol)
         Finally
             frm.Close()
             BorraCotizacion(99901) : BorraCotizacion(99902)

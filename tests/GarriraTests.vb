@@ -144,6 +144,10 @@ Public Class GarriraTests
         Assert.Equal(New Decimal() {16D, 8D, 0D}, cmbIva.Items.Cast(Of Object).Select(Function(o) CDec(o)).ToArray)
         Assert.Equal(16D, CDec(cmbIva.SelectedItem))
         Assert.Equal(CStr(Escalar(BDP, "SELECT COUNT(*) FROM vwCotIns")), Caja("lblIns").Text)
+        ' Un corchete o un comodín en la búsqueda por nombre se buscan como texto.
+        Caja("txtNombre").Text = "CAMARA ["
+        Assert.Equal("0", Caja("lblIns").Text)
+        Caja("txtNombre").Text = ""
         Dim davGpo = CType(Campo(frm, "davGpo"), DataView)
         Assert.Contains(davGpo.Cast(Of DataRowView), Function(r) CInt(r("aCve")) = 91)
         Assert.Contains(CType(Campo(frm, "davCnf"), DataView).Cast(Of DataRowView), Function(r) CInt(r("aCve")) = 981)

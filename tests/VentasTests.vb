@@ -249,6 +249,13 @@ Public Class VentasTests
             Caja(frm, "txtDes").Text = "Venta modificada"
             Boton(frm, 2)
             Assert.Equal("Venta modificada", Escalar("BDPol", "SELECT PolVta_DesVta FROM PolVta WHERE PolVta_Fol='" & FOL & "'"))
+            ' Cero meses se toman como uno; un interés tecleado da la tasa anual sobre lo financiado.
+            Caja(frm, "txtFol").Text = FOL
+            Enter(frm, "txtMes", "0")
+            Assert.Equal("1", Caja(frm, "txtMes").Text)
+            Enter(frm, "txtMes", "6")
+            Enter(frm, "txtInt", "100")
+            Assert.Equal("20.00", Caja(frm, "txtPInt").Text)
             ' Licencia de cuatro caracteres: se rechaza; luego se cede la 97001 a la 97002.
             Caja(frm, "txtLicAct").Text = "9700" : Caja(frm, "txtLicNva").Text = "97002"
             Llama(frm, "btnAct_Click", Nothing, EventArgs.Empty)
@@ -270,7 +277,7 @@ Public Class VentasTests
     Public Sub ModificarVenta_CargaRecalculaYGraba()
         CreaVenta() : CreaAgente()
         Ejecuta("BDPol", "INSERT INTO PolIns VALUES ('" & FOL & "','197001','Bomba ventas','PZA',1,400,NULL), ('" & FOL & "','197002','Tubo ventas','MTS',2,300,NULL)")
-        Dialogos.CierraMensajes("frmVen_AltaSeries", "frmVen_AltaPagosConv", "frmVen_AltaPagosReal")
+        Dialogos.CierraMensajes("frmVen_ImpReportes", "frmVen_AltaSeries", "frmVen_AltaPagosConv", "frmVen_AltaPagosReal")
         Dim frm As New frmVen_ModVta2
         Try
             frm.Show() : Application.DoEvents()
@@ -279,12 +286,24 @@ Public Class VentasTests
             Assert.Equal("2", CType(Campo(frm, "davIns"), DataView).Count.ToString)
             Enter(frm, "txtVta", "1000")
             Enter(frm, "txtPdsc", "5")
+            ' Cero meses se toman como uno.
+            Enter(frm, "txtMes", "0")
+            Assert.Equal("1", Caja(frm, "txtMes").Text)
+            ' Sin posición la venta no se graba: ni comisión ni bitácora, y el folio sigue en pantalla.
+            Dim strPos = Caja(frm, "txtPos").Text
+            Caja(frm, "txtPos").Text = ""
             Boton(frm, 2)
+            Assert.Equal(0L, CLng(Escalar("BDSeg", "SELECT COUNT(*) FROM SegBitacora WHERE SegBitacora_Act LIKE 'Modificación: Venta.  Folio " & FOL & "%'")))
+            Assert.Equal(FOL, Caja(frm, "txtFol").Text)
+            Caja(frm, "txtPos").Text = strPos
+            ' Grabar e imprimir con la casilla de la venta marcada abre su reporte.
+            CType(Campo(frm, "chkImpVta"), CheckBox).Checked = True
+            Boton(frm, 6)
             Assert.Equal(50D, Num(Escalar("BDPol", "SELECT PolVta_Dsc FROM PolVta WHERE PolVta_Fol='" & FOL & "'")))
             Assert.True(Num(Escalar("BDPol", "SELECT PolCms_CmsDls FROM PolCms WHERE PolCms_Fol='" & FOL & "'")) > 0)
             Assert.Equal(1L, CLng(Escalar("BDSeg", "SELECT COUNT(*) FROM SegBitacora WHERE SegBitacora_Act LIKE 'Modificación: Venta.  Folio " & FOL & "%'")))
             Boton(frm, 8) : Boton(frm, 10) : Boton(frm, 12)
-            Assert.Equal({"frmVen_AltaSeries", "frmVen_AltaPagosConv", "frmVen_AltaPagosReal"}, Dialogos.FormasCerradas.Select(Function(f) f.GetType.Name).ToArray)
+            Assert.Equal({"frmVen_ImpReportes", "frmVen_AltaSeries", "frmVen_AltaPagosConv", "frmVen_AltaPagosReal"}, Dialogos.FormasCerradas.Select(Function(f) f.GetType.Name).ToArray)
         Finally
             frm.Close()
             BorraVenta(FOL)
@@ -353,6 +372,10 @@ Public Class VentasTests
             Boton(frm, 2)
             Assert.Equal("Saldos diferentes", CType(Campo(frm, "ErrorProv"), ErrorProvider).GetError(Caja(frm, "lblTot")))
             Assert.Equal(intAntes, CInt(Escalar("BDPol", "SELECT COUNT(*) FROM PolVta")))
+            ' Anticipo del total y un pago mensual: nada se financia y la tasa queda en cero.
+            Enter(frm, "txtPant", "100")
+            Enter(frm, "txtImpMes", "100")
+            Assert.Equal("0.00", Caja(frm, "txtPint").Text)
         Finally
             frm.Close()
         End Try
