@@ -41,4 +41,17 @@ Public Module ModuloGeneral
         Dim claRegSeg As New claseRegistraSeguridad
         claRegSeg.Registrar(strTipo, strActividad)
     End Sub
+
+    ''' <summary>Brackets the characters a DataView LIKE pattern reads as wildcards, so they match as text.</summary>
+    Public Function EscapaLike(ByVal strValor As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In strValor
+            If c = "["c OrElse c = "]"c OrElse c = "*"c OrElse c = "%"c Then
+                sb.Append("[").Append(c).Append("]")
+            Else
+                sb.Append(c)
+            End If
+        Next
+        Return sb.ToString()
+    End Function
 End Module

@@ -450,18 +450,6 @@ Public Class frmVen_ConFolios
 
     End Function
 
-    Private Function EscapaLike(ByVal strValor As String) As String
-        Dim sb As New System.Text.StringBuilder
-        For Each c As Char In strValor
-            If c = "["c OrElse c = "]"c OrElse c = "*"c OrElse c = "%"c Then
-                sb.Append("[").Append(c).Append("]")
-            Else
-                sb.Append(c)
-            End If
-        Next
-        Return sb.ToString()
-    End Function
-
     Private Sub grdFol_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdFol.Click
         Try
             If grdFol.CurrentRowIndex <> -1 Then grdFol.Select(grdFol.CurrentRowIndex)

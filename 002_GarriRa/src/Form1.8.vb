@@ -445,18 +445,6 @@ Partial Public Class Form1
         lblIns.Text = davIns.Count.ToString
     End Sub
 
-    Private Function EscapaLike(ByVal s As String) As String
-        Dim sb As New System.Text.StringBuilder
-        For Each c As Char In s
-            If c = "["c OrElse c = "]"c OrElse c = "*"c OrElse c = "%"c Then
-                sb.Append("[").Append(c).Append("]")
-            Else
-                sb.Append(c)
-            End If
-        Next
-        Return sb.ToString
-    End Function
-
     Private Sub Procesa_grid2()
         intTip = cmbSel.SelectedIndex
         Select Case intTip
