@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' Catálogo de cotizaciones (issue 11): frmVen_AltaIns y las formas que abre desde su barra, cada una
+' Catálogo de cotizaciones: frmVen_AltaIns y las formas que abre desde su barra, cada una
 ' corrida desde su pantalla contra el sustituto de SQL Server, con dos renglones y un error inofensivo
 ' que la pantalla detecta. Datos propios (insumos 960001/960002, grupos 961/962, ivas 96/97,
 ' configuraciones 961/962) se crean y se borran.

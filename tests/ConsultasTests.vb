@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' Formas de consulta y de series (issue 8): cada una se abre, lee sus renglones por el sustituto de
+' Formas de consulta y de series: cada una se abre, lee sus renglones por el sustituto de
 ' SQL Server, se filtra con su caja de búsqueda y entrega la clave elegida en la variable del módulo
 ' que leen sus llamadores. Datos propios (cliente 98801, insumos 198801/398801, grupos 988/989,
 ' usuario 9881, venta 98800001) se crean y se borran.

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports System.Linq
 Imports CrystalDecisions.CrystalReports.Engine
 
-' Consultas, reportes y mantenimiento (issue 13): cada trabajo corre desde su pantalla, abierta con el
+' Consultas, reportes y mantenimiento: cada trabajo corre desde su pantalla, abierta con el
 ' manejador de frmVen_MenuPrincipal (sin su Load, que corre la cadena de licencias), contra el sustituto
 ' de SQL Server. Los datos propios (ventas 97301001/97301002 del cliente 97301, asesor 0973, grupo 973,
 ' presupuesto 2019973001) se crean en el constructor y se borran al final.

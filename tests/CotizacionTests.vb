@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports CrystalDecisions.CrystalReports.Engine
 
-' Cotizaciones de RenroRix (issues 11 y 4): frmVen_Cotizar2 graba e imprime (reporte 36), carga una
+' Cotizaciones de RenroRix: frmVen_Cotizar2 graba e imprime (reporte 36), carga una
 ' cotización anterior por frmVen_ConFolios; frmVen_ConFolios filtra, elige e imprime (36 y 39); el
 ' trabajo oculto de frmVen_MenuPrincipal crea las tablas en una base vacía. Los mensajes y el visor
 ' del reporte los cierra Dialogos; las filas que crea cada prueba se borran al final.

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports System.Linq
 Imports System.Diagnostics
 
-' GarriRa (issues 10 y 11): su arranque hasta el acceso y los trabajos de cotización de Form1, contra el
+' GarriRa: su arranque hasta el acceso y los trabajos de cotización de Form1, contra el
 ' sustituto de SQL Server. Los datos propios (grupos 91/92, insumos 980001-980003, configuración 981,
 ' la cotización 99001 y las que graba la prueba, cliente "Cliente GarriRa") se crean y se borran.
 Public Class GarriraTests

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' Pantallas del menú (issue 9): cada una se abre desde su manejador de frmVen_MenuPrincipal (sin su
+' Pantallas del menú: cada una se abre desde su manejador de frmVen_MenuPrincipal (sin su
 ' Load, que corre la cadena de licencias), muestra lo que tiene la base y corre su impresión o su
 ' borrado. Un Timer actúa sobre la pantalla; Dialogos contesta los MessageBox y cierra los reportes.
 Public Class MenuPantallasTests

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' Ventas, pagos, facturado y comisiones (issue 12): cada trabajo corre desde su pantalla contra el
+' Ventas, pagos, facturado y comisiones: cada trabajo corre desde su pantalla contra el
 ' sustituto de SQL Server, con dos o más renglones y un error inofensivo que la pantalla detecta.
 ' Los datos propios (cliente 97001, insumos 197001/197002, folios 979xxxxx) se crean y se borran.
 Public Class VentasTests
