@@ -4,7 +4,7 @@
 --
 -- Column order is the order of the code's INSERT ... VALUES lists without a column list and of
 -- its SELECT * readers by ordinal. The quotation tables and vwCot* views follow the CREATE
--- batches in frmVen_MenuPrincipal.10.vb (PicLogo_Click), widened by the columns the code also
+-- batches in frmVen_MenuPrincipal.Licencia.vb (PicLogo_Click), widened by the columns the code also
 -- reads or writes (PolCotCot_Obs/Ref, PolCotIns_Vec/Tc/Mn, PolCotPrm_InsInst2/PorInst).
 --
 -- Auto keys: SQL Server skips an IDENTITY column in INSERT ... VALUES without a column list.
@@ -20,7 +20,7 @@ USE BDPol;
 
 -- ---------------------------------------------------------------------------------------------
 -- Folio counters read over the BDPol connection: SELECT * ... WHERE OpeFol_Cve = '0001';
--- ordinal 2 is the sales folio (GetInt32(2), cmnuCli2.9), ordinal 5 the quotation folio
+-- ordinal 2 is the sales folio (GetInt32(2), cmnuCli2.Procesos), ordinal 5 the quotation folio
 -- (GetInt32(5) + 1, then UPDATE OpeFol SET OpeFol_FolCot, frmVen_Cotizar2 / GarriRa Form1).
 -- ---------------------------------------------------------------------------------------------
 CREATE TABLE OpeFol (
@@ -34,7 +34,7 @@ CREATE TABLE OpeFol (
 );
 
 -- ---------------------------------------------------------------------------------------------
--- Sales header: 41 values (cmnuCli2.8 Grabar_Vta); read by ordinal in frmVen_ModVta2,
+-- Sales header: 41 values (cmnuCli2.Grabar Grabar_Vta); read by ordinal in frmVen_ModVta2,
 -- frmVen_ModifVenta, frmVen_AltaFacturado, frmVen_AltaPagosConv/Real.
 -- ---------------------------------------------------------------------------------------------
 CREATE TABLE PolVta (
@@ -82,7 +82,7 @@ CREATE TABLE PolVta (
     PRIMARY KEY (PolVta_Fol)
 );
 
--- Sale lines: 7 values (cmnuCli2.8 Grabar_Ins).
+-- Sale lines: 7 values (cmnuCli2.Grabar Grabar_Ins).
 CREATE TABLE PolIns (
     PolIns_Fol varchar(8) NOT NULL,
     PolIns_Ins varchar(6),
@@ -94,7 +94,7 @@ CREATE TABLE PolIns (
     KEY (PolIns_Fol)
 );
 
--- Receivables schedule and payments: 13 values (cmnuCli2.9 Grabar_Cdx, frmVen_AltaPagosConv
+-- Receivables schedule and payments: 13 values (cmnuCli2.Procesos Grabar_Cdx, frmVen_AltaPagosConv
 -- Tip '0', frmVen_AltaPagosReal Tip '1'); PolCdx_Con is the auto key (vwCdx aCon).
 CREATE TABLE PolCdx (
     PolCdx_Con     int NOT NULL AUTO_INCREMENT INVISIBLE,
@@ -115,7 +115,7 @@ CREATE TABLE PolCdx (
     KEY (PolCdx_Fol)
 );
 
--- Commissions: ordinal 0 is the auto key, then 14 values (cmnuCli2.9 Grabar_Cms, frmVen_ModVta2,
+-- Commissions: ordinal 0 is the auto key, then 14 values (cmnuCli2.Procesos Grabar_Cms, frmVen_ModVta2,
 -- frmVen_AltComisGen Tip '0', frmVen_AltComis Tip '1').
 CREATE TABLE PolCms (
     PolCms_Con    int NOT NULL AUTO_INCREMENT,
@@ -152,7 +152,7 @@ CREATE TABLE PolFdo (
     KEY (PolFdo_Fol)
 );
 
--- Sales agents: ordinals 1 name, 2 short name, 3 department, 4 zone (cmnuCli2.7, frmVen_ModVta2).
+-- Sales agents: ordinals 1 name, 2 short name, 3 department, 4 zone (cmnuCli2.Lecturas, frmVen_ModVta2).
 CREATE TABLE PolAse (
     PolAse_Cve    varchar(4) NOT NULL,
     PolAse_Nol    varchar(60),
@@ -178,7 +178,7 @@ CREATE TABLE PolZon (
 );
 
 -- Parameters, row '0001': ordinals 1 Smm .. 8 Cap (decimals), 9 Ano (int, a combo index),
--- 10 Email, 11 Vec (flag vector, written with Mid), 12 Tca (frmVen_ManPrm, frmVen_MenuPrincipal.8).
+-- 10 Email, 11 Vec (flag vector, written with Mid), 12 Tca (frmVen_ManPrm, frmVen_MenuPrincipal.Configuracion).
 CREATE TABLE PolPrm (
     PolPrm_Cve    varchar(4) NOT NULL,
     PolPrm_Smm    decimal(18,4),
@@ -205,9 +205,9 @@ CREATE TABLE PolHse (
 );
 
 -- ---------------------------------------------------------------------------------------------
--- Quotations (frmVen_MenuPrincipal.10.vb CREATE batches, widened where the code reads/writes more)
+-- Quotations (frmVen_MenuPrincipal.Licencia.vb CREATE batches, widened where the code reads/writes more)
 -- ---------------------------------------------------------------------------------------------
--- Lines: 15 values (frmVen_Cotizar2.3 Proceso_GrabarCdx, GarriRa Form1.6).
+-- Lines: 15 values (frmVen_Cotizar2.Grabar Proceso_GrabarCdx, GarriRa Form1.Lecturas).
 CREATE TABLE PolCotCdx (
     PolCotCdx_Con    int NOT NULL AUTO_INCREMENT INVISIBLE,
     PolCotCdx_Fol    int,
@@ -229,7 +229,7 @@ CREATE TABLE PolCotCdx (
     KEY (PolCotCdx_Fol)
 );
 
--- Header: 18 values (frmVen_Cotizar2.3 Proceso_GrabarCot, GarriRa Form1.5): the script's 16
+-- Header: 18 values (frmVen_Cotizar2.Grabar Proceso_GrabarCot, GarriRa Form1.Eventos): the script's 16
 -- plus observations and reference.
 CREATE TABLE PolCotCot (
     PolCot_Fol       int NOT NULL,

@@ -1,6 +1,6 @@
 ' Registros de archivo de acceso aleatorio del menú principal (FileOpen/FilePut de longitud fija).
 Module Module1
-    ' Renglón de la llave SS de licencia (frmVen_MenuPrincipal.10.vb Leer_Licencia_SSkey).
+    ' Renglón de la llave SS de licencia (frmVen_MenuPrincipal.Licencia.vb Leer_Licencia_SSkey).
     Public Structure RegistroLicencia
         <VBFixedString(6)> Public Licencia As String
         <VBFixedString(80)> Public NombreFiscal As String
