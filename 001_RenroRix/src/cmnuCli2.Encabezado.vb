@@ -4,7 +4,7 @@ Imports System.Math
 Partial Public Class cmnuCli2
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub cmnuCli2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
@@ -49,7 +49,7 @@ Partial Public Class cmnuCli2
     ''' <summary>
     ''' These are the same resets as on load, so shared state does not carry into the next sale.
     ''' </summary>
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub cmnuCli2_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         Inicializar_camposTxt()
         Inicializar_Insumo()
         Inicializar_Cdx()

@@ -267,7 +267,7 @@ Public Class frmVen_AltComis
     ''' <param name="e">Evento que se dispara</param>
     ''' <remarks></remarks>
 
-    Private Sub frmCom_Compras_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVen_AltComis_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         modClaveFol = ""
@@ -285,7 +285,7 @@ Public Class frmVen_AltComis
         txtAse.Focus()
     End Sub
 
-    Private Sub frmCom_Compras_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmVen_AltComis_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
     End Sub
 
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick

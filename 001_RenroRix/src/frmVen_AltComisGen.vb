@@ -276,7 +276,7 @@ Public Class frmVen_AltComisGen
 #End Region
 
 #Region " *-* Carga del formulario *-* "
-    Private Sub frmCom_Compras_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVen_AltComisGen_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         modClaveFol = ""
@@ -300,7 +300,7 @@ Public Class frmVen_AltComisGen
 #End Region
 
 #Region " *-* Cierre del formulario *-* "
-    Private Sub frmCom_Compras_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmVen_AltComisGen_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
     End Sub
 #End Region
 

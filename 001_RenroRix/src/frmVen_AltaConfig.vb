@@ -18,7 +18,7 @@ Public Class frmVen_AltaConfig
     Dim Respuesta
     Dim bolErrLeer As Boolean
     Dim bolErrDatos As Boolean
-    Private Sub frmVen_AltaGrupos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVen_AltaConfig_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Inicializar_Campos()
         Exhibe_Gpo()
     End Sub

@@ -239,7 +239,7 @@ Public Class frmVen_AltaFacturado
         InitializeComponent()
     End Sub
 
-    Private Sub frmCom_Compras_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVen_AltaFacturado_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         ' Cleared so cmsConFol_Click can tell whether the lookup dialog set a folio.
@@ -253,7 +253,7 @@ Public Class frmVen_AltaFacturado
         txtFol.Focus()
     End Sub
 
-    Private Sub frmCom_Compras_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmVen_AltaFacturado_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
     End Sub
 

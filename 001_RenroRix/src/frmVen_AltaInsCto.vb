@@ -76,7 +76,7 @@ Public Class frmVen_AltaInsCto
     Dim datFec As Date
     Dim Respuesta As Object
 
-    Private Sub frmVen_AltaIns_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVen_AltaInsCto_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Exhibe_Ins()
     End Sub
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick

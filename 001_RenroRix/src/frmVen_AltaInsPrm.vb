@@ -25,7 +25,7 @@ Public Class frmVen_AltaInsPrm
     Dim Respuesta
     Dim decPor As Decimal
 
-    Private Sub frmVen_AltaGrupos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVen_AltaInsPrm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Leer_Prm()
 
         txtIns1.Focus()

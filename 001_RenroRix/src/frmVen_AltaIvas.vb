@@ -23,7 +23,7 @@ Public Class frmVen_AltaIvas
     Private Respuesta
     Dim decPor As Decimal
 
-    Private Sub frmVen_AltaGrupos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVen_AltaIvas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call Inicializar_Campos()
         Call Exhibe_Gpo()
     End Sub

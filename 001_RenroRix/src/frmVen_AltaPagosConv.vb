@@ -213,7 +213,7 @@ Partial Public Class frmVen_AltaPagosConv
 
     End Sub
 
-    Private Sub frmCom_Compras_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVen_AltaPagosConv_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Manda a traer el logotipo de la empresa 
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
@@ -235,7 +235,7 @@ Partial Public Class frmVen_AltaPagosConv
 
     End Sub
 
-    Private Sub frmCom_Compras_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmVen_AltaPagosConv_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
     End Sub
 
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick

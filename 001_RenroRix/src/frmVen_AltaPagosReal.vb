@@ -203,7 +203,7 @@ Public Class frmVen_AltaPagosReal : Inherits System.Windows.Forms.Form
     Dim claRegSeg As New claseRegistraSeguridad
 
 #Region "Cargar Datos"
-    Private Sub frmCom_Compras_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVen_AltaPagosReal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
 
@@ -219,7 +219,7 @@ Public Class frmVen_AltaPagosReal : Inherits System.Windows.Forms.Form
         txtFol.Focus()
     End Sub
 
-    Private Sub frmCom_Compras_Closed(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Closed
+    Private Sub frmVen_AltaPagosReal_Closed(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Closed
     End Sub
 
 #End Region

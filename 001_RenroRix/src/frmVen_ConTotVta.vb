@@ -102,7 +102,7 @@ Public Class frmVen_ConTotVta
         InitializeComponent()
     End Sub
 
-    Private Sub frmPol_ConsultaProveedores_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVen_ConTotVta_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Exhibir logo
         claExhibeLogo.clase_ExhibeLogo()
         Me.PicLogo.Image = claExhibeLogo.clase_imgLogo

@@ -51,7 +51,7 @@ Public Class frmVen_ConsultarAsesores
 
 #End Region
 
-    Private Sub frmCnt_ConsultaAse_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVen_ConsultarAsesores_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         Me.PicLogo.Image = claExhibeLogo.clase_imgLogo
         ' This is cleared first so that closing without picking an advisor leaves no key behind.

@@ -126,7 +126,7 @@ Public Class frmVen_ConsultarFol
     Dim datFecha1, datFecha2 As Date
     Dim strDirUti As String = "\Utilerias Ejemplo\Utilerias de Base de datos SQL"
 
-    Private Sub frmPol_ConsultaProveedores_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVen_ConsultarFol_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         '' para exhibir el logo 
         claExhibeLogo.clase_ExhibeLogo()

@@ -72,7 +72,7 @@ Public Class frmVen_ImpReportes
     ''' Runs once per form instance. It resolves strPF, then loads the chosen report under a wait
     ''' cursor.
     ''' </summary>
-    Private Sub frmCnt_ImpReportes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVen_ImpReportes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' leer programfiles desde variable de sistema
         strPF = Environment.GetEnvironmentVariable("processor_architecture")
         ' PROCESSOR_ARCHITECTURE reports the architecture the running process sees. When it is
@@ -90,7 +90,7 @@ Public Class frmVen_ImpReportes
         ExhibeReporte()
         Cursor.Current = Cursors.Default
     End Sub
-    Private Sub frmCnt_ImpReportes_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmVen_ImpReportes_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Dim intEstado As Integer = modRep
     End Sub
     Private Sub ExhibeReporte()

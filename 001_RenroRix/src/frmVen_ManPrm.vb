@@ -39,7 +39,7 @@ Public Class frmVen_ManPrm
     ''' SelectedIndex. Leer_Parametros and Leer_ParametrosPol load modVecFac, modMesOpe and mVecPol,
     ''' which Exhibe_parametros and both connection checks read.
     ''' </summary>
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVen_ManPrm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         modClaveDep = ""
@@ -53,7 +53,7 @@ Public Class frmVen_ManPrm
         txtPos.Focus()
     End Sub
 
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmVen_ManPrm_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Call Inicializar_camposTxt()
         txtPos.Focus()
     End Sub

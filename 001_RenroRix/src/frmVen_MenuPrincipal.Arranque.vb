@@ -2,7 +2,7 @@ Imports System.IO
 Partial Public Class frmVen_MenuPrincipal
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmPol_MenuPrincipal_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVen_MenuPrincipal_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ''==============================================================================
         ''Leer Módulo
@@ -457,7 +457,7 @@ Partial Public Class frmVen_MenuPrincipal
 
     End Sub
 
-    Private Sub frmPol_MenuPrincipal_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frmVen_MenuPrincipal_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         'Regitrar salida 
 
         'Acul

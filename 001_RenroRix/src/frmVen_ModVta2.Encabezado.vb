@@ -6,7 +6,7 @@ Imports System.Windows.Forms
 Partial Public Class frmVen_ModVta2
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVen_ModVta2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
 
@@ -48,7 +48,7 @@ Partial Public Class frmVen_ModVta2
         txtFol.Focus()
     End Sub
 
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frmVen_ModVta2_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         Inicializar_camposTxt()
         Inicializar_Insumo()
         Inicializar_Cdx()

@@ -4,7 +4,7 @@ Partial Public Class frmVen_ModifVenta
     Inherits System.Windows.Forms.Form
 
 #Region "Declaraciones"
-    Private Sub frmVip_AltaEstados_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVen_ModifVenta_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Exhibimos el logo
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
@@ -38,7 +38,7 @@ Partial Public Class frmVen_ModifVenta
     ''' <summary>
     ''' The fields are cleared on close as well as on load.
     ''' </summary>
-    Private Sub frmVip_AltaEstados_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frmVen_ModifVenta_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Closed
 
         Inicializar_camposTxt()
 
