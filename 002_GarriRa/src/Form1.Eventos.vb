@@ -147,7 +147,7 @@ Partial Public Class Form1
 
     Private Sub txtIns_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtIns.KeyDown
 
-        If e.KeyCode = 13 Or e.KeyCode = 40 Then
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Len(txtIns.Text) <> 6 Then
                 Beep()
                 ErrorProv.SetError(txtIns, "Debe ser de 6 dígitos")
@@ -170,7 +170,7 @@ Partial Public Class Form1
 
     Private Sub txtCant_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCant.KeyDown
 
-        If e.KeyCode = 13 Or e.KeyCode = 40 Then
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             Try
                 intCan = CInt(txtCant.Text)
             Catch ex As Exception
@@ -205,7 +205,7 @@ Partial Public Class Form1
 
     Private Sub txtPre_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPre.KeyDown
 
-        If e.KeyCode = 13 Or e.KeyCode = 40 Then
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             Try
                 decPre = CDec(txtPre.Text)
             Catch ex As Exception
@@ -235,7 +235,7 @@ Partial Public Class Form1
 
     Private Sub txtDsc_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDsc.KeyDown
 
-        If e.KeyCode = 13 Or e.KeyCode = 40 Then
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             Try
                 decPorDsc = CDec(txtDsc.Text)
             Catch ex As Exception
@@ -265,7 +265,7 @@ Partial Public Class Form1
 
     Private Sub cmbIva_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbIva.KeyDown
 
-        If e.KeyCode = 13 Or e.KeyCode = 40 Then
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             txtOrd.Focus()
         End If
 
@@ -273,7 +273,7 @@ Partial Public Class Form1
 
     Private Sub txtOrd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtOrd.KeyDown
 
-        If e.KeyCode = 13 Or e.KeyCode = 40 Then
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             Try
                 intOrd = CInt(txtOrd.Text)
             Catch ex As Exception
