@@ -106,6 +106,7 @@ Partial Public Class frmVen_Cotizar2
                         intCan = 1
                         decPre = decInst
                         decTot = decInst
+                        decIva = (decTot * decPorIva) / 100
                         txtDsc.Focus()
                     End If
                     '

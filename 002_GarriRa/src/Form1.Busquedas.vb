@@ -156,6 +156,7 @@ Partial Public Class Form1
                         intCan = 1
                         decPre = decInst
                         decTot = decInst 'esto mientras se calculan bien los servicios y el descto. por el ahorrador
+                        decIva = (decTot * decPorIva) / 100
                         txtDsc.Focus()
                     End If
                     ' Registra_Grid is called with no arguments after the shared fields are set,
@@ -244,6 +245,7 @@ Partial Public Class Form1
                         intCan = 1
                         decPre = decInst
                         decTot = decInst 'esto mientras se calculan bien los servicios y el descto. por el ahorrador
+                        decIva = (decTot * decPorIva) / 100
                         txtDsc.Focus()
                     End If
                     Registra_Grid()
