@@ -291,7 +291,7 @@ Partial Public Class cmnuCli2
             'Cuando hay error
             MessageBox.Show(eEnviar.Message.ToString)
         Finally
-            If cmdCdx IsNot Nothing Then cmdCdx.Dispose()
+            cmdCdx.Dispose()
             dapCdx.Dispose()
             If darCdx IsNot Nothing Then darCdx.Close()
             cnnBDCdx.Close()
@@ -462,7 +462,6 @@ Partial Public Class cmnuCli2
         Calcular_DecAnt()
         Asignar_decMes()
         Asignar_decPint()
-        Asignar_decPiva()
         Calcular_decAntIva()
         Calcular_decImpMes()
         Calcular_decPagMesIva()

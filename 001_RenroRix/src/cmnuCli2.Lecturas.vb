@@ -24,7 +24,7 @@ Partial Public Class cmnuCli2
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            If cmdCli IsNot Nothing Then cmdCli.Dispose()
+            cmdCli.Dispose()
             dapCli.Dispose()
             If darCli IsNot Nothing Then darCli.Close()
             cnnBDOpeCli.Close()
@@ -326,7 +326,7 @@ Partial Public Class cmnuCli2
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            If cmdPrm IsNot Nothing Then cmdPrm.Dispose()
+            cmdPrm.Dispose()
             dapPrm.Dispose()
             If darPrm IsNot Nothing Then darPrm.Close()
             cnnBDPol.Close()

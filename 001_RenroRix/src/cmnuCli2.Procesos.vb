@@ -158,7 +158,7 @@ Partial Public Class cmnuCli2
             MessageBox.Show(ex.Message.ToString())
             Exit Sub
         Finally
-            If cmdFolio IsNot Nothing Then cmdFolio.Dispose()
+            cmdFolio.Dispose()
             dapFolio.Dispose()
             If darFolio IsNot Nothing Then darFolio.Close()
             cnnBDFolio.Close()

@@ -63,7 +63,7 @@ Partial Public Class frmVen_MenuPrincipal
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString())
         Finally
-            If cmdCiudades IsNot Nothing Then cmdCiudades.Dispose()
+            cmdCiudades.Dispose()
             dapCiudades.Dispose()
             If darCiudades IsNot Nothing Then darCiudades.Close()
             cnnBDOpeCiu.Close()

@@ -644,7 +644,7 @@ Partial Public Class frmVen_ModVta2
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            If cmdCdx IsNot Nothing Then cmdCdx.Dispose()
+            cmdCdx.Dispose()
             dapCdx.Dispose()
             If darCdx IsNot Nothing Then darCdx.Close()
             cnnBDCdx.Close()

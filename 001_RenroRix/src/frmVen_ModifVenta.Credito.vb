@@ -130,7 +130,7 @@ Partial Public Class frmVen_ModifVenta
             MessageBox.Show(ex.Message.ToString)
 
         Finally
-            If cmdIva IsNot Nothing Then cmdIva.Dispose()
+            cmdIva.Dispose()
             dapIva.Dispose()
             If darIva IsNot Nothing Then darIva.Close()
             cnnBDOpe.Close()
