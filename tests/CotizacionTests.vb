@@ -269,20 +269,32 @@ Public Class CotizacionTests
             arrFol = dav.Cast(Of DataRowView).Select(Function(r) CInt(r("aFol"))).ToArray()
             Assert.Contains(99901, arrFol)
             Assert.DoesNotContain(99902, arrFol)
+            ' El logo se abre con la contraseña del servidor; Enter en el usuario muestra las de todos.
+            Dialogos.CierraMensajes()
+            Dim tmr = ContestaInputBox(Psw, "")
+            Try
+                Llama(frm, "PicLogo_Click", frm, EventArgs.Empty)
+            Finally
+                tmr.Stop()
+            End Try
+            dav = CType(Ctl(frm, "grdFol"), DataGrid).DataSource
+            Assert.Contains(99902, dav.Cast(Of DataRowView).Select(Function(r) CInt(r("aFol"))))
         Finally
             frm.Close()
             BorraCotizacion(99901) : BorraCotizacion(99902)
         End Try
     End Sub
 
-    ''' <summary>Escribe strClave en el InputBox "Clave de acceso..." en cuanto aparece.</summary>
-    Private Shared Function ContestaInputBox(ByVal strClave As String) As Timer
+    ''' <summary>Escribe las claves, una por cada InputBox "Clave de acceso..." (la última se repite), en cuanto aparecen.</summary>
+    Private Shared Function ContestaInputBox(ByVal ParamArray arrClaves As String()) As Timer
         Dim tmr As New Timer With {.Interval = 100}
+        Dim intVez = 0
         AddHandler tmr.Tick,
             Sub()
                 For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If frm.Text = "Clave de acceso..." Then
-                        frm.Controls.OfType(Of TextBox)().First().Text = strClave
+                    If frm.Text = "Clave de acceso..." AndAlso frm.Visible Then
+                        frm.Controls.OfType(Of TextBox)().First().Text = arrClaves(Math.Min(intVez, arrClaves.Length - 1))
+                        intVez += 1
                         frm.Controls.OfType(Of Button)().First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
                     End If
                 Next
@@ -298,7 +310,7 @@ Public Class CotizacionTests
         Escalar("BDPol", "CREATE DATABASE BDPolVacia")
         modstrcnnBDPol = Conexion("BDPolVacia")
         Dialogos.CierraMensajes()
-        Dim tmr = ContestaInputBox((Now.Year + Now.Month + Now.Day + 1996).ToString)
+        Dim tmr = ContestaInputBox(Psw)
         Dim frmMenu As New frmVen_MenuPrincipal
         Try
             Llama(frmMenu, "PicLogo_Click", frmMenu, EventArgs.Empty)

@@ -468,7 +468,7 @@ Public Class frmVen_ConFolios
 
     Private Sub PicLogo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicLogo.Click
         strPsw = InputBox("Para uso exclusivo de Norvalia...", "Clave de acceso...")
-        If strPsw <> (CInt(Now.Year) + CInt(Now.Month) + CInt(Now.Day) + 1991).ToString Then
+        If strPsw <> modPswSql Then
             Beep()
             MessageBox.Show("Contraseña inválida", "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub

@@ -366,7 +366,7 @@ Partial Public Class frmVen_MenuPrincipal
     Private Sub PicLogo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicLogo.Click
         strPsw = InputBox("Para uso exclusivo de Contoso...", "Clave de acceso...")
         Select Case strPsw
-            Case (Now.Year + Now.Month + Now.Day + 1991 + 5).ToString
+            Case modPswSql
             Case Else
                 Beep()
                 MessageBox.Show("Contraseña inválida", "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Error)
