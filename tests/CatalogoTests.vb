@@ -70,6 +70,13 @@ Public Class CatalogoTests
             ' La rejilla ordenada por Descripción, como al pulsar su encabezado: un alta nueva no queda al final de la vista.
             Dim dav = CType(Campo(frm, "davIns"), DataView)
             dav.Sort = "aDes"
+            ' Sin la base de operaciones la primera búsqueda avisa del error y la forma sigue.
+            modstrcnnBDOpe = Conexion("BDNoExiste")
+            Caja(frm, "txtIns").Text = "960009"
+            Assert.NotEqual("", Mensajes())
+            Dialogos.Mensajes.Clear()
+            PreparaModulo()
+            Boton(frm, 4)
             Enter(frm, "txtIns", "96000")
             Assert.Equal("Debe ser de 6 dígitos", Aviso(frm, "txtIns"))
             Renglon(frm, "grdGpo", "davGpo", "aCve", "961", "Click")
@@ -84,10 +91,13 @@ Public Class CatalogoTests
             Caja(frm, "txtDes").Text = "CABLE CATALOGO"
             CType(Campo(frm, "chkVec1"), CheckBox).Checked = True
             Enter(frm, "txtTc", "1")
+            Enter(frm, "txtMn", "")
             Enter(frm, "txtMn", "0")
+            CType(Campo(frm, "dtpFec"), DateTimePicker).Value = #2/3/2026#
             Enter(frm, "txtCto", "10")
             Enter(frm, "txtUnit", "25.5")
             Assert.Equal("100.00|80.00|961|00000 25.50|10.00|962|10000", Guardados())
+            Assert.Equal(#2/3/2026#, CDate(Escalar("BDPol", "SELECT PolCotIns_Fec FROM PolCotIns WHERE PolCotIns_Ins='960002'")))
             ' Cambio: clic en el renglón de 960001 y nuevo precio.
             Renglon(frm, "grdIns", "davIns", "aIns", "960001", "Click")
             Assert.Equal("CAMARA CATALOGO", Caja(frm, "txtDes").Text)

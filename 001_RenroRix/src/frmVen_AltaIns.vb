@@ -265,7 +265,10 @@ Public Class frmVen_AltaIns
     Private Sub txtTc_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTc.KeyDown
         If e.KeyCode = Keys.Return Or e.KeyCode = Keys.Down Then
             ' Example: 13.5 is shown as 13.5000.
-            txtTc.Text = Format(CDec(txtTc.Text), "##0.0000").ToString
+            Try
+                txtTc.Text = Format(CDec(txtTc.Text), "##0.0000").ToString
+            Catch exa As Exception
+            End Try
             txtMn.Focus()
         End If
     End Sub
@@ -281,7 +284,10 @@ Public Class frmVen_AltaIns
 
     Private Sub txtMn_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtMn.KeyDown
         If e.KeyCode = Keys.Return Or e.KeyCode = Keys.Down Then
-            txtMn.Text = Format(CDec(txtMn.Text), "##0.00").ToString
+            Try
+                txtMn.Text = Format(CDec(txtMn.Text), "##0.00").ToString
+            Catch exa As Exception
+            End Try
             txtCto.Focus()
         End If
     End Sub
@@ -299,7 +305,11 @@ Public Class frmVen_AltaIns
         If e.KeyCode = Keys.Return Or e.KeyCode = Keys.Down Then
             ' The cost is shown with two decimals and the margin is worked out again, so lblPor
             ' follows the new cost.
-            txtCto.Text = Format(CDec(txtCto.Text), "##0.00").ToString
+            Try
+                txtCto.Text = Format(CDec(txtCto.Text), "##0.00").ToString
+            Catch exa As Exception
+            End Try
+            datFec = dtpFec.Value.Date
             Exhibe_Porc()
             txtUnit.Focus()
         End If
@@ -316,7 +326,11 @@ Public Class frmVen_AltaIns
 
     Private Sub txtUnit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtUnit.KeyDown
         If e.KeyCode = Keys.Return Or e.KeyCode = Keys.Down Then
-            txtUnit.Text = Format(CDec(txtUnit.Text), "##0.00").ToString
+            Try
+                txtUnit.Text = Format(CDec(txtUnit.Text), "##0.00").ToString
+            Catch exa As Exception
+            End Try
+            datFec = dtpFec.Value.Date
             Exhibe_Porc()
             ' Enter on the price field saves without pressing Grabar.
             Proceso_Grabar()
@@ -492,7 +506,7 @@ Public Class frmVen_AltaIns
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If darIns IsNot Nothing Then darIns.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -533,7 +547,7 @@ Public Class frmVen_AltaIns
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If darIns IsNot Nothing Then darIns.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -921,8 +935,8 @@ Public Class frmVen_AltaIns
         Dim exaPor As System.Exception
         '--
         Try
-            ' datFec holds the last grid row clicked. For a code typed by hand it keeps whatever
-            ' date it held before.
+            ' datFec holds the last grid row clicked, or the picker's date once Enter is pressed on
+            ' cost or price. For a code typed by hand it keeps whatever date it held before.
             dtpFec.Value = datFec.Date
         Catch exaFec
             dtpFec.Value = Today.Date

@@ -204,7 +204,7 @@ Public Class frmVen_AltaInsPro
         Finally
             Me.cmdIns.Dispose()
             Me.dapIns.Dispose()
-            Me.darIns.Close()
+            If Me.darIns IsNot Nothing Then Me.darIns.Close()
             Me.cnnBDOpe.Close()
             Me.cnnBDOpe.Dispose()
         End Try
@@ -232,7 +232,7 @@ Public Class frmVen_AltaInsPro
         Finally
             Me.cmdIns.Dispose()
             Me.dapIns.Dispose()
-            Me.darIns.Close()
+            If Me.darIns IsNot Nothing Then Me.darIns.Close()
             Me.cnnBDOpe.Close()
             Me.cnnBDOpe.Dispose()
         End Try
@@ -312,7 +312,7 @@ Public Class frmVen_AltaInsPro
         Finally
             Me.cmdIns.Dispose()
             Me.dapIns.Dispose()
-            Me.darIns.Close()
+            If Me.darIns IsNot Nothing Then Me.darIns.Close()
             Me.cnnBDOpe.Close()
             Me.cnnBDOpe.Dispose()
         End Try

@@ -167,7 +167,7 @@ Partial Public Class frmVen_AltaSeries
                 lblNomCli.Text = darFol(2).ToString.Trim
                 bolExisteFol = True
             End If
-            darFol.Close()
+            If darFol IsNot Nothing Then darFol.Close()
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString)
         Finally

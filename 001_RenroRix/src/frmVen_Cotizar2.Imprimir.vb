@@ -364,7 +364,7 @@ Partial Public Class frmVen_Cotizar2
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If darIns IsNot Nothing Then darIns.Close()
             cnnBDPol.Close()
             cnnBDPol.Dispose()
         End Try

@@ -196,7 +196,7 @@ Partial Public Class frmVen_Cotizar2
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If darIns IsNot Nothing Then darIns.Close()
             cnnBDPol.Close()
             cnnBDPol.Dispose()
         End Try
@@ -358,7 +358,7 @@ Partial Public Class frmVen_Cotizar2
         Finally
             cmdSeg.Dispose()
             dapSeg.Dispose()
-            darSeg.Close()
+            If darSeg IsNot Nothing Then darSeg.Close()
             cnnBDSeg.Close()
             cnnBDSeg.Dispose()
         End Try

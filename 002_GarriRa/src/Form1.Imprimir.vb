@@ -483,7 +483,7 @@ Partial Public Class Form1
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If darIns IsNot Nothing Then darIns.Close()
             cnnBDPol.Close()
             cnnBDPol.Dispose()
         End Try
@@ -529,7 +529,7 @@ Partial Public Class Form1
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If darIns IsNot Nothing Then darIns.Close()
             cnnBDPol.Close()
             cnnBDPol.Dispose()
         End Try

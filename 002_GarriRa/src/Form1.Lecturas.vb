@@ -233,7 +233,7 @@ Partial Public Class Form1
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If darIns IsNot Nothing Then darIns.Close()
         End Try
     End Sub
 
