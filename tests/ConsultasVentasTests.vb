@@ -250,6 +250,12 @@ Public Class ConsultasVentasTests
                 Assert.Equal(4, modRep)
                 Assert.Equal(0D, mAju)
                 Assert.Contains(Reporte().TablaDatos.Rows.Cast(Of DataRow), Function(r) CDec(r("aImp")) = 225D AndAlso CDec(r("aExt")) = 450D)
+                ' Sin folios a la vista, un reporte por folio no imprime nada y la pantalla sigue.
+                Ctl(frm, "lblCli").Text = "97399" : Llama(frm, "Procesa_grid")
+                CType(Ctl(frm, "cmbRep"), ComboBox).SelectedIndex = 1
+                Dialogos.FormasCerradas.Clear()
+                Pulsa(frm, 6)
+                Assert.Empty(Dialogos.FormasCerradas)
             End Sub)
     End Sub
 

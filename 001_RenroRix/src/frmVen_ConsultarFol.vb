@@ -274,10 +274,10 @@ Public Class frmVen_ConsultarFol
                         Cursor.Current = Cursors.WaitCursor
 
                         modRep = 3
-                        Asigna_campos()
 
                         '' para imprimir 
                         Try
+                            Asigna_campos()
 
                             strFol2 = "SELECT * FROM vwVtaIns WHERE aFol = " & PreparaStr(modClaveFol)
                             Cargar_Folio()
@@ -303,10 +303,10 @@ Public Class frmVen_ConsultarFol
 
                         modRep = 1
 
-                        Asigna_campos()
 
                         '' para imprimir 
                         Try
+                            Asigna_campos()
 
                             strFol2 = "SELECT * FROM vwVtaCdx WHERE aFol = " & PreparaStr(modClaveFol) & " ORDER BY aFecVen, aTip"
                             Cargar_Folio()
@@ -329,10 +329,10 @@ Public Class frmVen_ConsultarFol
                         Cursor.Current = Cursors.WaitCursor
 
                         modRep = 4
-                        Asigna_campos()
 
                         '' para imprimir 
                         Try
+                            Asigna_campos()
 
                             strFol2 = "SELECT * FROM vwVtaIns WHERE aFol = " & PreparaStr(modClaveFol)
                             Cargar_Folio()
@@ -365,10 +365,10 @@ Public Class frmVen_ConsultarFol
 
                         modRep = 5
 
-                        Asigna_campos()
 
                         '' para imprimir 
                         Try
+                            Asigna_campos()
 
                             strFol2 = "SELECT * FROM vwVtaIns WHERE aFol = " & PreparaStr(modClaveFol)
                             Cargar_Folio()
@@ -393,10 +393,10 @@ Public Class frmVen_ConsultarFol
                         Cursor.Current = Cursors.WaitCursor
 
                         modRep = 6
-                        Asigna_campos()
 
                         '' para imprimir 
                         Try
+                            Asigna_campos()
 
                             strFol2 = "SELECT * FROM vwFdo WHERE aFol = " & PreparaStr(modClaveFol) & " ORDER BY aFec, aFac"
                             Cargar_Folio()
@@ -444,10 +444,10 @@ Public Class frmVen_ConsultarFol
                             modRep = 27
                         End If
 
-                        Asigna_campos()
 
                         '' para imprimir 
                         Try
+                            Asigna_campos()
                             strFol2 = "SELECT * FROM vwVtaCdx WHERE aFol = " & PreparaStr(modClaveFol) & " ORDER BY aFecVen, aTip"
                             Cargar_Folio()
 
@@ -851,7 +851,7 @@ Public Class frmVen_ConsultarFol
                 modClaveFol = davFol.Item(grdFol.CurrentRowIndex())("aFol").ToString.Trim
 
             Catch ex As Exception
-                modClavePol = ""
+                modClaveFol = ""
             End Try
 
             Try
@@ -905,8 +905,11 @@ Public Class frmVen_ConsultarFol
 
             Procesa_grid()
         Else
-            Asigna_campos()
-            Me.Close()
+            Try
+                Asigna_campos()
+                Me.Close()
+            Catch ex As Exception
+            End Try
         End If
 
     End Sub
