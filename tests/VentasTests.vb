@@ -138,6 +138,10 @@ Public Class VentasTests
         Ejecuta("BDSeg", "DELETE FROM SegBitacora WHERE SegBitacora_Act LIKE '" & strBitacora & "%'")
         Dialogos.CierraMensajes("frmVen_ImpReportes")
         frm.Show() : Application.DoEvents()
+        ' Una clave que no existe deja cerrada la captura.
+        Caja(frm, strLlave).Text = StrDup(strValor.Length, "9")
+        Application.DoEvents()
+        Assert.False(Caja(frm, renglones(0)(0)).Enabled)
         Caja(frm, strLlave).Text = strValor
         Application.DoEvents()
         Dim bolPrimero = True
@@ -151,6 +155,9 @@ Public Class VentasTests
                 Enter(frm, ren(i), ren(i + 1))
             Next
         Next
+        ' Enter en la descripción con el importe borrado no graba.
+        Caja(frm, "txtImp").Text = ""
+        Enter(frm, "txtDes", "Sin importe")
         Assert.Equal("2", Escalar("BDPol", "SELECT COUNT(*) FROM " & strDe).ToString)
         Dim decAntes = Num(Escalar("BDPol", "SELECT SUM(" & strCol & ") FROM " & strDe))
         ClicRenglon(frm, 0)
@@ -193,6 +200,15 @@ Public Class VentasTests
                 {New String() {"txtImp", "1000", "txtTca", "1", "txtDes", "Pago 1"},
                  New String() {"txtImp", "500", "txtTca", "1", "txtDes", "Pago 2"}},
                 "PolCdx_Abo|PolCdx WHERE PolCdx_Fol='" & FOL & "' AND PolCdx_Tip='1'", "Reporte: Pagos Realizados.  Folio " & FOL)
+            ' Un pago con tipo de cambio de cuatro decimales se graba otra vez sin redondearlo.
+            Ejecuta("BDPol", "UPDATE PolCdx SET PolCdx_Tca=13.1234 WHERE PolCdx_Fol='" & FOL & "' AND PolCdx_Tip='1'")
+            Dim frm As New frmVen_AltaPagosReal
+            frm.Show() : Application.DoEvents()
+            Caja(frm, "txtFol").Text = FOL
+            ClicRenglon(frm, 0)
+            Llama(frm, "btnGrabar_Click", Nothing, EventArgs.Empty)
+            frm.Close()
+            Assert.Equal(13.1234D, Num(Escalar("BDPol", "SELECT PolCdx_TcaPag FROM PolCdx WHERE PolCdx_Fol='" & FOL & "' AND PolCdx_Tip='1'")))
         Finally
             BorraVenta(FOL)
         End Try
@@ -364,6 +380,10 @@ Public Class VentasTests
         Try
             frm.Show() : Application.DoEvents()
             Caja(frm, "txtDes").Text = "Sin cliente"
+            Boton(frm, 2)
+            Assert.Equal("No existe el cliente", CType(Campo(frm, "ErrorProv"), ErrorProvider).GetError(Caja(frm, "txtCli")))
+            ' Un cliente que no existe no pasa aunque el segundo cliente sí exista.
+            Caja(frm, "txtCli").Text = "97999" : Caja(frm, "txtCli2").Text = "97001"
             Boton(frm, 2)
             Assert.Equal("No existe el cliente", CType(Campo(frm, "ErrorProv"), ErrorProvider).GetError(Caja(frm, "txtCli")))
             ' Cliente y agente sí, pero sin calendario: los saldos no cuadran.

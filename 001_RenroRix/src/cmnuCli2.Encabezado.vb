@@ -180,9 +180,7 @@ Partial Public Class cmnuCli2
     Private Sub txtCli2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCli2.TextChanged
         If Len(txtCli2.Text) = txtCli2.MaxLength Then
             Leer_Cli2()
-            ' Leer_Cli and Leer_Cli2 share bolExisteCli, so this reads whatever the second lookup
-            ' left.
-            If bolExisteCli = True Then
+            If bolExisteCli2 = True Then
                 ErrorProv.SetError(txtCli2, "")
                 txtAse.Focus()
             Else

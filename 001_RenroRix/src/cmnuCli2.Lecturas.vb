@@ -5,7 +5,7 @@ Partial Public Class cmnuCli2
 
     Private Sub Leer_Cli2()
         Try
-            bolExisteCli = False
+            bolExisteCli2 = False
 
             cnnBDOpeCli.ConnectionString = modstrcnnBDOpe
             cnnBDOpeCli.Open()
@@ -17,7 +17,7 @@ Partial Public Class cmnuCli2
 
             If darCli.HasRows Then
                 If darCli.Read Then
-                    bolExisteCli = True
+                    bolExisteCli2 = True
                 End If
             End If
 

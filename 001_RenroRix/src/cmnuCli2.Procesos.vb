@@ -312,7 +312,7 @@ Partial Public Class cmnuCli2
             ErrorProv.SetError(Me.txtCli, "")
         End If
         txtCli2.Text = StrDup(5 - Len(txtCli2.Text), "0") & txtCli2.Text
-        If bolExisteCli = False Then
+        If bolExisteCli2 = False Then
             Beep()
             ErrorProv.SetError(Me.txtCli2, "No existe el cliente")
             Return False

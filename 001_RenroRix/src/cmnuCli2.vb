@@ -317,6 +317,7 @@ Partial Public Class cmnuCli2
         Dim bolExisteHoj As Boolean
         Dim bolExisteTip As Boolean
         Dim bolExisteCli As Boolean
+        Dim bolExisteCli2 As Boolean
         Dim bolExisteSer As Boolean
         Dim bolExistePol As Boolean
         Dim bolExisteIva As Boolean

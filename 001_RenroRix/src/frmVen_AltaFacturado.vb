@@ -286,7 +286,7 @@ Public Class frmVen_AltaFacturado
         ' until KeyDown pads them.
         If Len(txtFol.Text) = txtFol.MaxLength Then
             Call Leer_Folio()
-            txtFac.Enabled = True
+            txtFac.Enabled = bolExisteFol
             txtFac.Focus()
             If Not bolExisteFol Then
                 ErrorProv.SetError(txtFol, "No existe el folio")
@@ -426,6 +426,7 @@ Public Class frmVen_AltaFacturado
                 End Try
                 txtTca.Text = Format(decTca, "##0.0000").ToString
                 bolExisteFac = True
+                If ValidaCampos() = False Then Exit Sub
                 Call Proceso_Registrar()
                 ' Calcula_total leaves the grid on row 0, so only a remembered row beyond the
                 ' first needs to be selected again.
@@ -502,8 +503,6 @@ Public Class frmVen_AltaFacturado
     End Sub
 
     Private Sub btnGrabar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGrabar.Click
-        ' Only this button path runs ValidaCampos. Enter in txtDes checks just the description
-        ' before saving.
         If Not ValidaCampos() Then Exit Sub
         Call Proceso_Registrar()
         ' Same reselection as in txtDes_KeyDown. Row 0 is already current after the refresh.
@@ -926,7 +925,7 @@ Public Class frmVen_AltaFacturado
         Finally
             cmdFac.Dispose()
             dapFac.Dispose()
-            darFac.Close()
+            If darFac IsNot Nothing Then darFac.Close()
             cnnBDFac.Close()
             cnnBDFac.Dispose()
         End Try
@@ -1003,7 +1002,7 @@ Public Class frmVen_AltaFacturado
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
-            darFol.Close()
+            If darFol IsNot Nothing Then darFol.Close()
             cnnBDFol.Close()
             cnnBDFol.Dispose()
         End Try

@@ -271,10 +271,9 @@ Partial Public Class frmVen_AltaPagosConv
         'obtiene los datos del folio con el que crear el cargo 
         If Len(txtFol.Text) = txtFol.MaxLength Then
             Leer_Folio()
-            txtImp.Enabled = True
+            txtImp.Enabled = bolExisteFol
             txtImp.Focus()
-            ' The amount box is enabled even when the folio does not exist. Only an existing folio
-            ' locks txtFol and loads its payments.
+            ' Only an existing folio opens the amount box, locks txtFol and loads its payments.
             If Not bolExisteFol Then
                 ErrorProv.SetError(txtFol, "No existe el folio")
                 txtFol.Focus()
@@ -359,6 +358,7 @@ Partial Public Class frmVen_AltaPagosConv
                     decImp = 0
                 End Try
                 txtImp.Text = Format(decImp, "#,##0.00").ToString
+                If ValidaCampos() = False Then Exit Sub
                 Proceso_Registrar()
                 ' Row 0 is skipped because Calcula_total already leaves it current after the
                 ' reload.
@@ -750,7 +750,7 @@ Partial Public Class frmVen_AltaPagosConv
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
-            darFol.Close()
+            If darFol IsNot Nothing Then darFol.Close()
             cnnBDFol.Close()
             cnnBDFol.Dispose()
         End Try

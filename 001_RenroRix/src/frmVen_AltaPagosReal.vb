@@ -261,7 +261,7 @@ Public Class frmVen_AltaPagosReal : Inherits System.Windows.Forms.Form
         ' Enter or Down pads it in txtFol_KeyDown.
         If Len(txtFol.Text) = txtFol.MaxLength Then
             Leer_Folio()
-            txtImp.Enabled = True
+            txtImp.Enabled = bolExisteFol
             txtImp.Focus()
             If bolExisteFol = False Then
                 ErrorProv.SetError(txtFol, "No existe el folio")
@@ -432,8 +432,7 @@ Public Class frmVen_AltaPagosReal : Inherits System.Windows.Forms.Form
                 decTca = 1
             End Try
             txtTca.Text = Format(decTca, "##0.0000").ToString
-            ' The row is saved without calling ValidaCampos, so a zero amount is written if one
-            ' got this far.
+            If ValidaCampos() = False Then Exit Sub
             Proceso_Registrar()
             ' Row 0 is left alone because Calcula_total already leaves the first row current.
             If intCRI >= 1 Then
@@ -471,7 +470,7 @@ Public Class frmVen_AltaPagosReal : Inherits System.Windows.Forms.Form
 
             dtpFec.Value = CDate(davCdx.Item(grdCdx.CurrentRowIndex)("aFecPag"))
             txtImp.Text = Format(CDec(davCdx.Item(grdCdx.CurrentRowIndex)("aAbo")), "#,##0.00")
-            txtTca.Text = Format(CDec(davCdx.Item(grdCdx.CurrentRowIndex)("aTca")), "#,##0.00")
+            txtTca.Text = Format(CDec(davCdx.Item(grdCdx.CurrentRowIndex)("aTca")), "##0.0000")
 
             txtImpMn.Text = Format(CDec(davCdx.Item(grdCdx.CurrentRowIndex)("aAboPes")), "#,##0.00")
             txtDes.Text = davCdx.Item(grdCdx.CurrentRowIndex)("aDes").ToString.Trim
@@ -997,7 +996,7 @@ Public Class frmVen_AltaPagosReal : Inherits System.Windows.Forms.Form
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
-            darFol.Close()
+            If darFol IsNot Nothing Then darFol.Close()
             cnnBDFol.Close()
             cnnBDFol.Dispose()
         End Try
